@@ -1,0 +1,78 @@
+''' <summary>
+''' Each picture first tries the PpbRAE file and falls back to the ToxX file if that throws.
+''' Whichever loads first is cached and returned from then on. The catch takes any exception, not
+''' only a missing file.
+''' </summary>
+Public Class LoadImagesPpbRAE
+    Inherits LoadImagesToxX
+
+
+    Public Overridable Overloads Function Comm() As System.Drawing.Image
+        Try
+            Return MyBase.Comm("PpbRAE-Comm.gif")
+        Catch
+            ' If the ToxX file also fails, this exception reaches the caller.
+            Return MyBase.Comm("ToxX-Comm.gif")
+        End Try
+    End Function
+
+    Public Overridable Overloads Function Fault() As System.Drawing.Image
+        Try
+            Return MyBase.Fault("PpbRAE-Fault.gif")
+        Catch
+            Return MyBase.Fault("ToxX-Fault.gif")
+        End Try
+    End Function
+
+    Public Overridable Overloads Function Alarm() As System.Drawing.Image
+        Try
+            Return MyBase.Alarm("PpbRAE-Alarm.gif")
+        Catch
+            Return MyBase.Alarm("ToxX-Alarm.gif")
+        End Try
+    End Function
+
+    Public Overridable Overloads Function Ack() As System.Drawing.Image
+        Try
+            Return MyBase.Ack("PpbRAE-Ack.gif")
+        Catch
+            Return MyBase.Ack("ToxX-Ack.gif")
+        End Try
+    End Function
+
+    Public Overridable Overloads Function Disabled() As System.Drawing.Image
+        Try
+            Return MyBase.Disabled("PpbRAE-Disabled.gif")
+        Catch
+            Return MyBase.Disabled("ToxX-Disabled.gif")
+        End Try
+    End Function
+
+    Public Overridable Overloads Function Enabled() As System.Drawing.Image
+        Try
+            Return MyBase.Enabled("PpbRAE-Enabled.gif")
+        Catch
+            Return MyBase.Enabled("ToxX-Enabled.gif")
+        End Try
+    End Function
+
+    Public Overridable Overloads Function Detail() As System.Drawing.Image
+        Try
+            Return MyBase.Detail("PpbRAE-Detail.gif")
+        Catch
+            Return MyBase.Detail("ToxX-Detail.gif")
+        End Try
+    End Function
+
+
+    ''' <summary>
+    ''' This shared instance is created when the class is first used.
+    ''' </summary>
+    Private Shared m_instance As LoadImagesPpbRAE = new LoadImagesPpbRAE()
+
+    Public Shared ReadOnly Property Instance() As LoadImagesPpbRAE
+        Get
+            Return m_instance
+        End Get
+    End Property
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class Map
+    Inherits System.Windows.Forms.Form
+
+End Class
