@@ -31,7 +31,7 @@ Public Class ActionEvent
         m_logDirectory = filePath
 
         ' One file per start, named down to the second.
-        Dim fileName = Date.Now.ToString("TORLEBEX LOG FILE yyyy-MM-dd HH-mm-ss") & ".log"
+        Dim fileName = Date.Now.ToString("'TORLEBEX LOG FILE' yyyy-MM-dd HH-mm-ss") & ".log"
         Dim torlebexLogFullPath = Path.Combine(filePath, fileName)
 
         ' Open the FileInfo object and then create the file
@@ -137,6 +137,13 @@ Public Class Action
         BATTERY
         FAULT_STATUS
         ALARM_STATUS
+        INFORMATIONAL
+        WARNING
+        [ERROR]
+        SIGNAL_CHANGE
+        BATTERY_CHANGE
+        SENSOR_FAULT
+        ALARM
 
     End Enum
 End Class

@@ -15,7 +15,7 @@ Partial Public Class Map
         ' missing LOG.TXT on first run does not stop startup.
         On Error Resume Next
 
-        vAppPath = Application.StartupPath & "\"
+        vAppPath = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location) & IO.Path.DirectorySeparatorChar
         ' Deleting the old log first means each run starts a fresh LOG.TXT before the first entry
         ' is written.
         Kill(vAppPath & "LOG.TXT")

@@ -27,7 +27,7 @@ Partial Public Class Map
         vShutdownTime = Now
         ' The unit number is the last two characters of the tag name, so "ToxX_07" gives 7. This
         ' must agree with the vIndex mapping below.
-        vToxXStatus = Main.vToxXStatus(vProlinxNum, CInt(Right(vToxXFrozen, 2)))
+        vToxXStatus = Main.vToxXStatus(vProlinxNum, CInt(Microsoft.VisualBasic.Right(vToxXFrozen, 2)))
         ' Clear every grid buffer first so that no value from the previously shown unit survives.
         ' Array.Clear sets the elements to Nothing, which the later = "" tests treat as empty.
         Array.Clear(vGridType, 0, 6)

@@ -215,6 +215,7 @@ Partial Public Class Map
 
     Private vSystemId As EventLog.DeviceId.SafeComUnitId
     Private vDrag As Boolean
+    Private vEventLogText As String
     Private vMouseX As Integer
     Private vMouseY As Integer
     Private vDataRow As DataRow

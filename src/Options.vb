@@ -76,7 +76,7 @@ Partial Public Class Options
     Private Sub cmdBrowseFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseFolder.Click
 
         FolderBrowserDialog.SelectedPath = ImagePath.Text
-        If FolderBrowserDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If FolderBrowserDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ImagePath.Text = FolderBrowserDialog.SelectedPath
         End If
 

@@ -1,0 +1,25 @@
+Public Class StartTests
+
+    <Fact>
+    Public Sub MainWindowLoadsSettingsConnectsAndLogsTheSession()
+        Program.Start()
+        WaitFor(Function() EventLogLines().Any(Function(l) l.Contains("SAFECOM: Alpha Active")))
+
+        Assert.True(Main.vKepwareOk)
+        Assert.Equal(7844, Kepware.vOPCTagCount)
+        Assert.Equal("Prolinx1", Main.vProlinx)
+        Assert.Equal("Alpha System", OnUi(Function() Main.frmMap.SystemName.Text))
+        Assert.Equal("Delta", OnUi(Function() Main.frmMap.lblProlinx4Name.Text))
+
+        Dim lines As String() = EventLogLines()
+        Assert.Contains(lines, Function(l) l.Contains("TorleBex Session Initiated"))
+        Dim logFile As String = Directory.GetFiles(ActionEvent.Instance.LogDirectory).OrderBy(Function(f) File.GetCreationTime(f)).Last()
+        Dim fileText As String
+        Using reader As New StreamReader(New FileStream(logFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            fileText = reader.ReadToEnd()
+        End Using
+        Assert.Contains("TorleBex Session Initiated", fileText)
+        Assert.Contains("SAFECOM: Alpha Active", fileText)
+    End Sub
+
+End Class
