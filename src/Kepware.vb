@@ -198,7 +198,7 @@ Module Kepware
 
     Public Sub ConnectedGroup_DataChange(ByVal TransactionID As Integer, ByVal NumItems As Integer, _
                                          ByRef ClientHandles As System.Array, ByRef ItemValues As System.Array, _
-                                         ByRef Qualities As System.Array, ByRef TimeStamps As System.Array)
+                                         ByRef Qualities As System.Array, ByRef TimeStamps As System.Array) Handles vOPCGroup.DataChange
 
         ' Reads OPC Data Values from all changed data
 
@@ -315,11 +315,13 @@ Module Kepware
 
     ''' <summary>
     ''' Any value containing "-99" counts as no reading and is shown empty. Others are rounded to
-    ''' one decimal, e.g. "12.36" gives "12.4". Non-numeric text makes CSng throw.
+    ''' one decimal, e.g. "12.36" gives "12.4". Text that is not a number, such as the LO, MID and HI
+    ''' set points of a CWA sensor, is shown as it is.
     ''' </summary>
     Public Function EnumGasValue(ByVal value As String) As String
 
         If InStr(value, "-99") = 0 Then
+            If Not IsNumeric(value) Then Return value
             EnumGasValue = Format(CSng(value), "##0.0")
             Exit Function
         End If

@@ -196,7 +196,7 @@ Partial Public Class Map
         Kepware.OPCWrite("Prolinx1.Tags.ToxX_02_Sensor4_Gas_Label", "VOC")
         Kepware.OPCWrite("Prolinx1.Tags.ToxX_02_Sensor5_Gas_Label", "RAD")
         Kepware.OPCWrite("Prolinx1.Tags.ToxX_02_Sensor6_Gas_Label", "CWA")
-        Kepware.OPCWrite("Prolinx1.Tags.ToxX_02_Sensor1_Gas_Value", "O.O")
+        Kepware.OPCWrite("Prolinx1.Tags.ToxX_02_Sensor1_Gas_Value", "0.0")
         Kepware.OPCWrite("Prolinx1.Tags.ToxX_02_Sensor2_Gas_Value", "0.0")
         Kepware.OPCWrite("Prolinx1.Tags.ToxX_02_Sensor3_Gas_Value", "0.0")
         Kepware.OPCWrite("Prolinx1.Tags.ToxX_02_Sensor4_Gas_Value", "0.0")

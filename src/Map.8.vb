@@ -200,6 +200,8 @@ Partial Public Class Map
             End If
         End If
 
+        UpdateRSSIEventLog(vProlinxNum, vToxXNum)
+
         ' While the unit hibernates, the fault rows stay cleared.
         If vDevHibernate(vProlinxNum, vIndex) = False Then
             vGridFaultMainPower(1) = "General Fault"
@@ -260,7 +262,7 @@ Partial Public Class Map
                         vGridStatus2(k, 2) = "Fault"
                         vGridStatus2(0, 1) = ""
                     End If
-                    If vDevFaultType(vProlinxNum, vIndex, k, CAL_FAULT) = "True" And vDevHibernate(vProlinxNum, vIndex) = False Then
+                    If vDevFaultType(vProlinxNum, vIndex, k, EOL_FAULT) = "True" And vDevHibernate(vProlinxNum, vIndex) = False Then
                         vGridFaultEOL(k - 1) = "EOL"
                         vGridStatus2(k, 3) = "Fault"
                         vGridStatus2(0, 1) = ""

@@ -1,7 +1,8 @@
 ' Stand-in for the OPC server (Kepware, with the gateways and detectors behind it) and its OPC
 ' Automation client, which cannot be had here. It keeps one value per item, answers writes and
 ' raises DataChange as the server does. Starting values come from OPCServer.tags in the program's
-' folder, one ItemID=Value line each; an item not listed reads 0.
+' folder, one ItemID=Value line each; an ItemID that starts with * gives the value of every item
+' whose ID ends with the rest of it. An item not listed reads 0.
 Namespace OPCAutomation
 
     Public Class OPCServer
@@ -78,8 +79,12 @@ Namespace OPCAutomation
             End Get
         End Property
 
+        ''' <summary>An item's own line first, then a line whose ItemID starts with * and ends the item's ID.</summary>
         Friend Function Value(ByVal itemID As String) As Object
             If m_server.Values.ContainsKey(itemID) Then Return m_server.Values(itemID)
+            For Each entry As KeyValuePair(Of String, Object) In m_server.Values
+                If entry.Key.StartsWith("*") AndAlso itemID.EndsWith(entry.Key.Substring(1), StringComparison.OrdinalIgnoreCase) Then Return entry.Value
+            Next
             Return 0
         End Function
 

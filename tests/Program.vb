@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
@@ -6,10 +7,17 @@ Imports System.Threading
 ''' </summary>
 Public Module Program
     Private m_started As Boolean
+    Private m_simulating As Boolean
 
     Public ReadOnly Property AppDir() As String
         Get
             Return Path.GetDirectoryName(GetType(Map).Assembly.Location)
+        End Get
+    End Property
+
+    Public ReadOnly Property Form() As Map
+        Get
+            Return Main.frmMap
         End Get
     End Property
 
@@ -25,26 +33,81 @@ Public Module Program
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        WaitFor(Function() Main.frmMap.IsHandleCreated AndAlso Main.frmMap.Visible, 60)
+        WaitFor(Function() Form.IsHandleCreated AndAlso Form.Visible, 60)
+    End Sub
+
+    ''' <summary>Started, past the ten dwell ticks of startup.</summary>
+    Public Sub Started()
+        Start()
+        WaitFor(Function() Main.vStartup, 60)
+    End Sub
+
+    ''' <summary>Started, with Simulation > Begin Simulation clicked once and its units enabled.</summary>
+    Public Sub Simulating()
+        Started()
+        If Not m_simulating Then
+            m_simulating = True
+            Click(Form.mnuBeginSim)
+        End If
+        WaitFor(Function() Main.vToxXStatus(1, 3) = "Enabled" AndAlso Main.vToxXStatus(2, 1) = "Enabled" AndAlso Main.vDevType(1, 1, 6) = "CWA")
+    End Sub
+
+    Public Sub Click(ByVal item As MenuItem)
+        OnUi(Sub() item.PerformClick())
+    End Sub
+
+    Public Sub Click(ByVal button As Button)
+        OnUi(Sub() button.PerformClick())
     End Sub
 
     Public Sub OnUi(ByVal action As System.Action)
-        Main.frmMap.Invoke(action)
+        Form.Invoke(action)
     End Sub
 
     Public Function OnUi(Of T)(ByVal f As Func(Of T)) As T
-        Return CType(Main.frmMap.Invoke(f), T)
+        Return CType(Form.Invoke(f), T)
     End Function
 
-    Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 30)
+    ''' <summary>Runs a private member of the main form on its thread.</summary>
+    Public Function CallForm(ByVal name As String, ParamArray args As Object()) As Object
+        Dim method As MethodInfo = GetType(Map).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Return OnUi(Function() method.Invoke(Form, args))
+    End Function
+
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 30,
+                       <System.Runtime.CompilerServices.CallerLineNumber> Optional ByVal line As Integer = 0,
+                       <System.Runtime.CompilerServices.CallerFilePath> Optional ByVal file As String = "")
         Dim until As Date = Date.Now.AddSeconds(seconds)
         While Not condition()
-            If Date.Now > until Then Throw New TimeoutException("condition not met in " & seconds & " s")
+            If Date.Now > until Then Throw New TimeoutException(String.Format("condition at {0}:{1} not met in {2} s", Path.GetFileName(file), line, seconds))
             Thread.Sleep(100)
         End While
     End Sub
 
     Public Function EventLogLines() As String()
-        Return OnUi(Function() Main.frmMap.lstEventLog.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToArray())
+        Return OnUi(Function() Form.lstEventLog.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToArray())
+    End Function
+
+    Public Function LogCount() As Integer
+        Return OnUi(Function() Form.lstEventLog.Items.Count)
+    End Function
+
+    ''' <summary>Waits for a line, written after the first <paramref name="from"/> lines, that holds every part.</summary>
+    Public Function WaitForLine(ByVal from As Integer, ByVal ParamArray parts As String()) As String
+        Dim found As String = Nothing
+        Try
+            WaitFor(Function()
+                        found = EventLogLines().Skip(from).FirstOrDefault(Function(l) parts.All(Function(p) l.Contains(p)))
+                        Return found IsNot Nothing
+                    End Function)
+        Catch ex As TimeoutException
+            Throw New TimeoutException("no log line with " & String.Join(" | ", parts) & " after line " & from & ":" & vbLf & String.Join(vbLf, EventLogLines().Skip(from).Take(40)))
+        End Try
+        Return found
+    End Function
+
+    ''' <summary>The OPC item index of a tag, as Kepware registered it.</summary>
+    Public Function Handle(ByVal itemID As String) As Integer
+        Return Array.IndexOf(Kepware.vOPCItemID, itemID)
     End Function
 End Module

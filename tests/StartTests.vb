@@ -8,8 +8,8 @@ Public Class StartTests
         Assert.True(Main.vKepwareOk)
         Assert.Equal(7844, Kepware.vOPCTagCount)
         Assert.Equal("Prolinx1", Main.vProlinx)
-        Assert.Equal("Alpha System", OnUi(Function() Main.frmMap.SystemName.Text))
-        Assert.Equal("Delta", OnUi(Function() Main.frmMap.lblProlinx4Name.Text))
+        Assert.Equal("Alpha System", OnUi(Function() Form.SystemName.Text))
+        Assert.Equal("Delta", OnUi(Function() Form.lblProlinx4Name.Text))
 
         Dim lines As String() = EventLogLines()
         Assert.Contains(lines, Function(l) l.Contains("TorleBex Session Initiated"))
