@@ -596,6 +596,15 @@ Link:
         ActionEvent.Instance.Log(Action.TypeEnum.USER_COMMAND, String.Format("SAFECOM: {0} Instrument: {1} - {2} Details Viewed", FormatSafeComName(vSystemId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum))))
     End Sub
 
+    Private Sub cmdLocate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLocate.Click
+        vActiveView(vProlinxNum) = "Map"
+        ShowMap()
+        UpdateGPS(vToxXFrozen)
+        Dim pin As MapPoint.Pushpin = AxMap.ActiveMap.FindPushpin(Replace(vToxXFrozen, "ToxX", "SAFEMTX"))
+        If Not pin Is Nothing Then pin.GoTo()
+        ActionEvent.Instance.Log(Action.TypeEnum.USER_COMMAND, String.Format("SAFECOM: {0} Instrument: {1} - {2} Locate", FormatSafeComName(vSystemId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum))))
+    End Sub
+
     Private Sub cmdChange_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdChange.Click
 
         'if the image view

@@ -240,7 +240,7 @@ Partial Public Class Map
             AxMap.OpenMap(vAppPath & "Default.ptm")
         Else
             vLastView = UCase(XMLRead("torlebex/systems/" & LCase(vProlinx) & "/last"))
-            vLastImage = UCase(XMLRead("torlebex/systems/" & LCase(vProlinx) & "/lastimage"))
+            vLastImage = XMLRead("torlebex/systems/" & LCase(vProlinx) & "/lastimage")
 
             ' If the saved image file is missing, the image falls back to Default.JPG.
             If Dir(vLastImage) = "" Then frmMap.ImageBox.Image = System.Drawing.Image.FromFile(vAppPath & "Default.JPG")

@@ -118,9 +118,9 @@ Namespace MapPoint
 
     Public Class Map
         Private ReadOnly m_owner As Control
-        Friend ReadOnly Pushpins As New List(Of Pushpin)
-        Friend Centre As Pushpin
-        Friend Zoom As Integer = 1
+        Public ReadOnly Pushpins As New List(Of Pushpin)
+        Public Centre As Pushpin
+        Public Zoom As Integer = 1
         Public ReadOnly DataSets As New DataSets(Me)
         Public ReadOnly PlaceCategories As New PlaceCategories
 
