@@ -223,6 +223,7 @@ Partial Public Class Map
             cmdFaults.Visible = True
             cmdDetails.Visible = True
             cmdLocate.Visible = True
+            cmdSendMsg.Visible = True
         End If
 
     End Sub

@@ -159,7 +159,7 @@ dialog_cancel:
 	''' vStat takes the gateway number as a string, "1" to "4", from the sender's Name, and must be
 	''' set before the Status dialog is created and shown.
 	''' </summary>
-	Private Sub Status_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Prolinx1.DoubleClick, Prolinx2.DoubleClick
+	Private Sub Status_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Prolinx1.DoubleClick, Prolinx2.DoubleClick, Prolinx3.DoubleClick, Prolinx4.DoubleClick
 
 		If sender.name = "Prolinx1" Then vStat = "1"
 		If sender.name = "Prolinx2" Then vStat = "2"

@@ -40,6 +40,12 @@ Public Module Program
     Public Sub Started()
         Start()
         WaitFor(Function() Main.vStartup, 60)
+        ' A dialog left open by a failed test would keep the main window disabled.
+        OnUi(Sub()
+                 For Each left As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot Form AndAlso f.Visible).ToList()
+                     left.Close()
+                 Next
+             End Sub)
     End Sub
 
     ''' <summary>Started, with Simulation > Begin Simulation clicked once and its units enabled.</summary>
@@ -70,8 +76,13 @@ Public Module Program
 
     ''' <summary>Runs a private member of the main form on its thread.</summary>
     Public Function CallForm(ByVal name As String, ParamArray args As Object()) As Object
-        Dim method As MethodInfo = GetType(Map).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        Return OnUi(Function() method.Invoke(Form, args))
+        Return CallOn(Form, name, args)
+    End Function
+
+    ''' <summary>Runs a private member of a window on the program's thread.</summary>
+    Public Function CallOn(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
+        Dim method As MethodInfo = target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Return OnUi(Function() method.Invoke(target, args))
     End Function
 
     Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 30,
@@ -104,6 +115,45 @@ Public Module Program
             Throw New TimeoutException("no log line with " & String.Join(" | ", parts) & " after line " & from & ":" & vbLf & String.Join(vbLf, EventLogLines().Skip(from).Take(40)))
         End Try
         Return found
+    End Function
+
+    ''' <summary>Starts something that opens a modal dialog, without waiting for it to close.</summary>
+    Public Sub Begin(ByVal action As System.Action)
+        Form.BeginInvoke(action)
+    End Sub
+
+    ''' <summary>Waits for an open window other than the main one whose title is given.</summary>
+    Public Function Dialog(ByVal title As String) As Form
+        Dim found As Form = Nothing
+        WaitFor(Function()
+                    found = OnUi(Function() Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f IsNot Form AndAlso f.Visible AndAlso f.Text = title))
+                    Return found IsNot Nothing
+                End Function)
+        Return found
+    End Function
+
+    ''' <summary>Types the text into the dialog's text box, if given, then clicks its button with that caption.</summary>
+    Public Sub Answer(ByVal dialog As Form, ByVal button As String, Optional ByVal text As String = Nothing)
+        OnUi(Sub()
+                 Dim controls As List(Of Control) = AllControls(dialog)
+                 If text IsNot Nothing Then controls.OfType(Of TextBox)().First().Text = text
+                 controls.OfType(Of Button)().First(Function(b) String.Equals(b.Text.Replace("&", ""), button, StringComparison.OrdinalIgnoreCase)).PerformClick()
+             End Sub)
+        WaitFor(Function() OnUi(Function() Not dialog.Visible))
+    End Sub
+
+    Private Function AllControls(ByVal parent As Control) As List(Of Control)
+        Dim list As New List(Of Control)
+        For Each c As Control In parent.Controls
+            list.Add(c)
+            list.AddRange(AllControls(c))
+        Next
+        Return list
+    End Function
+
+    ''' <summary>The value the program last saw for an OPC item.</summary>
+    Public Function OpcValue(ByVal itemID As String) As String
+        Return Kepware.vOPCValue(Handle(itemID))
     End Function
 
     ''' <summary>The OPC item index of a tag, as Kepware registered it.</summary>

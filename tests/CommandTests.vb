@@ -1,0 +1,186 @@
+''' <summary>Commands on a selected detector and the program's dialogs, from its start, against the OPC stand-in.</summary>
+Public Class CommandTests
+
+    Private Shared Sub SelectDetector(ByVal icon As PictureBox)
+        CallForm("Tox_Click", icon, EventArgs.Empty)
+    End Sub
+
+    Private Shared Sub ResumeCycle()
+        OnUi(Sub() If Form.cmdCycle.Visible Then Form.cmdCycle.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub SelectingEnablingAndDisablingADetectorAndSwitchingSystem()
+        Simulating()
+        SelectDetector(Form.pictureBoxToxX05)
+        Try
+            Assert.True(OnUi(Function() Form.cmdEnable.Visible AndAlso Form.cmdDisable.Visible AndAlso Form.cmdCycle.Visible))
+            Assert.False(OnUi(Function() Form.cmdAck.Visible OrElse Form.cmdFaults.Visible OrElse Form.cmdDetails.Visible OrElse Form.cmdLocate.Visible OrElse Form.cmdSendMsg.Visible))
+
+            Dim from As Integer = LogCount()
+            Click(Form.cmdEnable)
+            Assert.Equal("1", OpcValue("Prolinx1.Tags.ToxX_05_Poll_Cmd_Enable"))
+            Assert.Equal("YES", XML.XMLRead("torlebex/systems/prolinx1/toxx_05/enabled"))
+            WaitForLine(from, "Alpha Instrument:  5 - SAFEMTX Enabled")
+            WaitFor(Function() OnUi(Function() Form.pictureBoxToxX05.Image Is LoadImagesSAFEMTX.Instance.Enabled()))
+        Finally
+            Click(Form.cmdDisable)
+        End Try
+        Assert.Equal("0", OpcValue("Prolinx1.Tags.ToxX_05_Poll_Cmd_Enable"))
+        Assert.Equal("", XML.XMLRead("torlebex/systems/prolinx1/toxx_05/enabled"))
+        WaitFor(Function() OnUi(Function() Form.pictureBoxToxX05.Image Is LoadImagesSAFEMTX.Instance.Disabled()))
+        Assert.False(Main.vFrozen)
+
+        Dim switched As Integer = LogCount()
+        CallForm("Prolinx2_Click", Form.Prolinx2, EventArgs.Empty)
+        CallForm("Prolinx1_Click", Form.Prolinx1, EventArgs.Empty)
+        WaitForLine(switched, "SAFECOM: Bravo Activated")
+        WaitForLine(switched, "SAFECOM: Alpha Activated")
+        OnUi(Sub() Main.vSafeComStatus(3) = "Disabled")
+        CallForm("Prolinx3_Click", Form.Prolinx3, EventArgs.Empty)
+        OnUi(Sub() Main.vSafeComStatus(3) = "Enabled")
+        Assert.Equal("Prolinx1", Main.vProlinx)
+    End Sub
+
+    <Fact>
+    Public Sub CommandSendsTheChosenCommandThroughIndirectWrite()
+        Simulating()
+        SelectDetector(Form.pictureBoxToxX02)
+        Try
+            Begin(Sub() Form.cmdAck.PerformClick())
+            Answer(Dialog("Transmit Command"), "Cancel")
+            Assert.Equal("0", OpcValue("Prolinx1.Tags.ToxX_02_Write_Trigger"))
+
+            Dim from As Integer = LogCount()
+            Begin(Sub() Form.cmdAck.PerformClick())
+            Dim transmit As TransmitForm = CType(Dialog("Transmit Command"), TransmitForm)
+            Assert.False(OnUi(Function() transmit.RadioButton4.Enabled))
+            OnUi(Sub() transmit.RadioButton1.Checked = True)
+            Answer(transmit, "OK")
+            WaitForLine(from, "Alpha Instrument:  2 - SAFEMTX Acknowledge Sent")
+            Assert.Equal({"34", "1", "1", "1"}, {"Write_Address", "Write_Register", "Write_Type", "Write_Trigger"}.Select(Function(t) OpcValue("Prolinx1.Tags.ToxX_02_" & t)).ToArray())
+            Assert.False(OnUi(Function() Form.ProgressBar.Visible))
+        Finally
+            ResumeCycle()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MessageIsUpperCasedLimitedToTenCharactersAndWritten()
+        Simulating()
+        SelectDetector(Form.pictureBoxToxX01)
+        Try
+            Assert.True(OnUi(Function() Form.cmdSendMsg.Visible))
+            Dim from As Integer = LogCount()
+            Begin(Sub() Form.cmdSendMsg.PerformClick())
+            Answer(Dialog("Torlebex"), "OK", "evacuate now")
+            Answer(Dialog(""), "OK")
+            Answer(Dialog("Torlebex"), "OK", "leave")
+            WaitForLine(from, "Alpha Instrument:  1 - SAFEMTX Message Sent - LEAVE")
+            Assert.Equal("LEAVE", OpcValue("Prolinx1.Tags.ToxX_01_Message"))
+        Finally
+            ResumeCycle()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FaultsAndDetailsDialogsShowTheSelectedDetector()
+        Simulating()
+        SelectDetector(Form.pictureBoxToxX01)
+        Try
+            Dim from As Integer = LogCount()
+            Begin(Sub() Form.cmdFaults.PerformClick())
+            Dim faults As Faults = CType(Dialog("Instrument 1 - SAFEMTX"), Faults)
+            Dim faultRows As DataTable = OnUi(Function() CType(faults.DataGrid.DataSource, DataTable))
+            Assert.Equal({"Sensor", "Missing", "Power", "Calibration", "End of Life", "General"}, faultRows.Rows(0).ItemArray.Select(Function(o) o.ToString()).ToArray())
+            Assert.Equal(7, faultRows.Rows.Count)
+            Answer(faults, "Close")
+            WaitForLine(from, "Alpha Instrument:  1 - SAFEMTX Faults Viewed")
+
+            Begin(Sub() Form.cmdDetails.PerformClick())
+            Dim details As Details = CType(Dialog("Instrument 1 - SAFEMTX"), Details)
+            Dim detailRows As DataTable = OnUi(Function() CType(details.DataGrid.DataSource, DataTable))
+            Assert.Equal("CWA", detailRows.Rows(5)("Type"))
+            Assert.Equal("HI", detailRows.Rows(5)("Alm3"))
+            Answer(details, "Close")
+            WaitForLine(from, "Alpha Instrument:  1 - SAFEMTX Details Viewed")
+        Finally
+            ResumeCycle()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SetupSystemShowsGatewaysAndOpensEachGatewaysStatus()
+        Simulating()
+        Begin(Sub() Form.mnuOverview.PerformClick())
+        Dim setup As Overview = CType(Dialog("System Configuration"), Overview)
+        Assert.Equal("Charlie", OnUi(Function() setup.lblProlinx3Name.Text))
+        WaitFor(Function() OnUi(Function() setup.lblProlinx2Address.Text) = "127.0.0.2.0")
+
+        Begin(Sub() CallOn(setup, "Status_DoubleClick", setup.Prolinx4, EventArgs.Empty))
+        Dim status As Status = CType(Dialog("Delta"), Status)
+        Assert.Equal("0", OnUi(Function() status.lblModel.Text))
+        OnUi(Sub() status.Close())
+
+        Begin(Sub() setup.cmdProlinx4Disable.PerformClick())
+        WaitFor(Function() XML.XMLRead("torlebex/systems/prolinx4/enabled") = "NO")
+        Assert.Equal("Disabled", Main.vSafeComStatus(4))
+        OnUi(Sub() setup.cmdProlinx4Enable.PerformClick())
+        Assert.Equal("YES", XML.XMLRead("torlebex/systems/prolinx4/enabled"))
+
+        Dim from As Integer = LogCount()
+        Answer(setup, "OK")
+        WaitForLine(from, "Edit System Setup Dialog Viewed")
+    End Sub
+
+    <Fact>
+    Public Sub OptionsSaveTheTimesAndApplyTheIntervals()
+        Started()
+        Begin(Sub() Form.mnuOptions.PerformClick())
+        Dim options As Options = CType(Dialog("Options"), Options)
+        Assert.Equal(5D, OnUi(Function() options.CycleTime.Value))
+        OnUi(Sub() options.CycleTime.Value = 7)
+        Answer(options, "Cancel")
+        Assert.Equal("5", XML.XMLRead("torlebex/options/cycletime"))
+
+        Begin(Sub() Form.mnuOptions.PerformClick())
+        options = CType(Dialog("Options"), Options)
+        OnUi(Sub()
+                 options.CycleTime.Value = 6
+                 options.LogAll.Checked = True
+             End Sub)
+        CallOn(options, "LogAll_Click", options.LogAll, EventArgs.Empty)
+        Assert.True(OnUi(Function() options.LogAlarm.Checked AndAlso options.LogFault.Checked))
+        Answer(options, "OK")
+        Assert.Equal("6", XML.XMLRead("torlebex/options/cycletime"))
+        Assert.Equal(6000, OnUi(Function() Form.CycleTimer.Interval))
+        XML.XMLWrite("torlebex/options/cycletime", "5")
+        OnUi(Sub() Form.CycleTimer.Interval = 5000)
+    End Sub
+
+    <Fact>
+    Public Sub AboutManualAndExitQuestion()
+        Started()
+        Begin(Sub() Form.mnuAbout.PerformClick())
+        Dim about As AboutForm = CType(WaitForAbout(), AboutForm)
+        Assert.False(OnUi(Function() about.Label3.Visible))
+        OnUi(Sub() about.Close())
+
+        Begin(Sub() Form.mnuManual.PerformClick())
+        Answer(Dialog("Information"), "OK")
+
+        Begin(Sub() Form.mnuExit.PerformClick())
+        Answer(Dialog("Notice"), "No")
+        Assert.True(OnUi(Function() Form.Visible))
+    End Sub
+
+    Private Shared Function WaitForAbout() As Form
+        Dim found As Form = Nothing
+        WaitFor(Function()
+                    found = OnUi(Function() Application.OpenForms.OfType(Of AboutForm)().LastOrDefault(Function(f) f.Visible))
+                    Return found IsNot Nothing
+                End Function)
+        Return found
+    End Function
+
+End Class
