@@ -317,6 +317,9 @@ Errorhandler:
                 End If
 
                 vDisEn(Strings.Right(ToxX, 2)) = "Enabled"
+                ' In the layout view an enabled unit's marker shows, in its tray slot until it is
+                ' dragged onto the picture. RemovePin hides it again when the unit drops out.
+                If vView = 2 Then grpLocations.Controls("Box" & ToxXNumber).Visible = True
             End If
         End If
 

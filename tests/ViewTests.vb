@@ -60,17 +60,15 @@ Public Class ViewTests
         Click(Form.mnuLayout)
         Dim picture As Rectangle = OnUi(Function() New Rectangle(Form.ImageBox.Location, Form.ImageBox.Size))
         Dim onPicture As New Point(picture.X + 40, picture.Y + 30)
+        WaitFor(Function() OnUi(Function() Form.Box2.Visible AndAlso Form.Box2.Location = New Point(248, picture.Bottom + 8) AndAlso Form.Box3.Visible AndAlso Not Form.Box4.Visible))
         OnUi(Sub()
-                 Form.Box2.Visible = True
                  Form.Box2.Location = onPicture
-                 Form.Box3.Visible = True
                  Form.Box3.Location = New Point(picture.Right + 5, picture.Y)
              End Sub)
         CallForm("Box_MouseUp", Form.Box2, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         CallForm("Box_MouseUp", Form.Box3, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         Assert.Equal(CStr(onPicture.X), XML.XMLRead("torlebex/systems/prolinx1/toxx_02/xpos"))
         Assert.Equal("", XML.XMLRead("torlebex/systems/prolinx1/toxx_03/xpos"))
-        Assert.False(OnUi(Function() Form.Box3.Visible))
         Assert.Equal(New Point(264, picture.Bottom + 8), OnUi(Function() Form.Box3.Location))
 
         File.Copy("/tmp/Site.jpg", Path.Combine(AppDir, "Site.jpg"), True)
@@ -88,7 +86,7 @@ Public Class ViewTests
 
         Click(Form.cmdClear)
         Assert.Equal("", XML.XMLRead("torlebex/systems/prolinx1/toxx_02/xpos"))
-        Assert.False(OnUi(Function() Form.Box2.Visible))
+        Assert.Equal(New Point(248, picture.Bottom + 8), OnUi(Function() Form.Box2.Location))
         Click(Form.mnuMap)
     End Sub
 
@@ -97,16 +95,14 @@ Public Class ViewTests
         Started()
         Click(Form.mnuLayout)
         Dim picture As Rectangle = OnUi(Function() New Rectangle(Form.ImageBox.Location, Form.ImageBox.Size))
-        OnUi(Sub()
-                 Form.Box5.Visible = True
-                 Form.Box5.Location = New Point(picture.X + picture.Width \ 2, picture.Y + picture.Height \ 2)
-             End Sub)
+        WaitFor(Function() OnUi(Function() Form.Box1.Visible))
+        OnUi(Sub() Form.Box1.Location = New Point(picture.X + picture.Width \ 2, picture.Y + picture.Height \ 2))
         Dim columnWidth As Integer = OnUi(Function() Form.dataGridSensorData.TableStyles(0).GridColumnStyles(1).Width)
         Try
             OnUi(Sub() Form.Size = New Size(1400, 1000))
             Dim grown As Rectangle = OnUi(Function() New Rectangle(Form.ImageBox.Location, Form.ImageBox.Size))
             Assert.True(grown.Width > picture.Width AndAlso grown.Height > picture.Height)
-            Dim marker As Point = OnUi(Function() Form.Box5.Location)
+            Dim marker As Point = OnUi(Function() Form.Box1.Location)
             Assert.InRange(marker.X, grown.X + grown.Width \ 2 - 2, grown.X + grown.Width \ 2 + 2)
             Assert.InRange(marker.Y, grown.Y + grown.Height \ 2 - 2, grown.Y + grown.Height \ 2 + 2)
             Assert.True(OnUi(Function() Form.dataGridSensorData.TableStyles(0).GridColumnStyles(1).Width) > columnWidth)
@@ -116,7 +112,7 @@ Public Class ViewTests
             OnUi(Sub() Form.Size = New Size(800, 600))
             Assert.Equal(New Size(1024, 724), OnUi(Function() Form.Size))
         Finally
-            OnUi(Sub() Form.Box5.Visible = False)
+            Click(Form.cmdClear)
             Click(Form.mnuMap)
         End Try
     End Sub
