@@ -29,7 +29,7 @@ Partial Public Class Map
 
     '  ===  Logo button opens the company web site  ===
     Private Sub ELRONEXLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ELRONEXLogo.Click
-        System.Diagnostics.Process.Start("http://www.vendor.example")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.vendor.example")
     End Sub
 
     '  ===  Help > Manual refers to the instruction manual  ===

@@ -178,8 +178,8 @@ Partial Public Class Map
         ofdEventLogPreviousSession.InitialDirectory = ActionEvent.Instance.LogDirectory
         Dim result As DialogResult = ofdEventLogPreviousSession.ShowDialog()
         If result = DialogResult.OK Then
-            ' The file opens in whatever program the shell links to its type.
-            System.Diagnostics.Process.Start(ofdEventLogPreviousSession.FileName)
+            ' The file opens in whatever program the desktop's opener links to its type.
+            System.Diagnostics.Process.Start("xdg-open", ofdEventLogPreviousSession.FileName)
         End If
     End Sub
     Private Sub OnLogChange(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -1,14 +1,6 @@
 ''' <summary>Commands on a selected detector and the program's dialogs, from its start, against the OPC stand-in.</summary>
 Public Class CommandTests
 
-    Private Shared Sub SelectDetector(ByVal icon As PictureBox)
-        CallForm("Tox_Click", icon, EventArgs.Empty)
-    End Sub
-
-    Private Shared Sub ResumeCycle()
-        OnUi(Sub() If Form.cmdCycle.Visible Then Form.cmdCycle.PerformClick())
-    End Sub
-
     <Fact>
     Public Sub SelectingEnablingAndDisablingADetectorAndSwitchingSystem()
         Simulating()

@@ -1,15 +1,6 @@
 ''' <summary>Jobs of the live data path, each run from the program's start through its Simulation menu.</summary>
 Public Class LiveDataTests
 
-    ''' <summary>Freezes the display on a detector as a click on its icon does.</summary>
-    Private Shared Sub SelectDetector(ByVal icon As PictureBox)
-        CallForm("Tox_Click", icon, EventArgs.Empty)
-    End Sub
-
-    Private Shared Sub ResumeCycle()
-        OnUi(Sub() If Form.cmdCycle.Visible Then Form.cmdCycle.PerformClick())
-    End Sub
-
     <Fact>
     Public Sub ScanningShowsIconsGatewaysAndTheCycledSensorGrid()
         Simulating()

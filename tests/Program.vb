@@ -58,6 +58,16 @@ Public Module Program
         WaitFor(Function() Main.vToxXStatus(1, 3) = "Enabled" AndAlso Main.vToxXStatus(2, 1) = "Enabled" AndAlso Main.vDevType(1, 1, 6) = "CWA")
     End Sub
 
+    ''' <summary>Freezes the display on a detector as a click on its icon does.</summary>
+    Public Sub SelectDetector(ByVal icon As PictureBox)
+        CallForm("Tox_Click", icon, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Clicks Cycle when a detector is selected, so the display cycles again.</summary>
+    Public Sub ResumeCycle()
+        OnUi(Sub() If Form.cmdCycle.Visible Then Form.cmdCycle.PerformClick())
+    End Sub
+
     Public Sub Click(ByVal item As MenuItem)
         OnUi(Sub() item.PerformClick())
     End Sub

@@ -41,7 +41,7 @@ Public Class ViewTests
         Click(Form.mnuToxXUnit1GPSLoc1)
         Try
             WaitFor(Function() Main.vLatitude(1, 1) = 40.4344)
-            CallForm("Tox_Click", Form.pictureBoxToxX01, EventArgs.Empty)
+            SelectDetector(Form.pictureBoxToxX01)
             Dim from As Integer = LogCount()
             Click(Form.cmdLocate)
             Assert.True(OnUi(Function() Form.mnuMap.Checked AndAlso Form.AxMap.Visible))
@@ -50,7 +50,7 @@ Public Class ViewTests
             WaitForLine(from, "Alpha Instrument:  1 - SAFEMTX Locate")
         Finally
             Click(Form.mnuToxXUnit1GPSDisable)
-            OnUi(Sub() Form.cmdCycle.PerformClick())
+            ResumeCycle()
         End Try
     End Sub
 
