@@ -114,6 +114,24 @@ Public Class CommandTests
         Assert.Equal("0", OnUi(Function() status.lblModel.Text))
         OnUi(Sub() status.Close())
 
+        Begin(Sub() setup.cmdProlinx4Name.PerformClick())
+        Answer(Dialog("Input"), "OK", "Echo")
+        Assert.Equal("Echo", OnUi(Function() Form.lblProlinx4Name.Text))
+        Assert.Equal("Echo", XML.XMLRead("torlebex/systems/prolinx4/name"))
+        Begin(Sub() setup.cmdProlinx4Name.PerformClick())
+        Answer(Dialog("Input"), "OK", "Delta")
+
+        Begin(Sub() setup.cmdProlinx4Address.PerformClick())
+        Answer(Dialog("Input"), "OK", "127.0.0.9")
+        Assert.Equal("127.0.0.9", XML.XMLRead("torlebex/systems/prolinx4/ip"))
+        Assert.Equal("127.0.0.9.0", OpcValue("Prolinx4.Tags._System._DeviceID"))
+        Begin(Sub() setup.cmdProlinx4Address.PerformClick())
+        Answer(Dialog("Input"), "OK", "127.0.0.4")
+
+        Begin(Sub() setup.cmdDefaults.PerformClick())
+        Answer(Dialog("Confirm"), "No")
+        Assert.Equal("127.0.0.1", XML.XMLRead("torlebex/systems/prolinx1/ip"))
+
         Begin(Sub() setup.cmdProlinx4Disable.PerformClick())
         WaitFor(Function() XML.XMLRead("torlebex/systems/prolinx4/enabled") = "NO")
         Assert.Equal("Disabled", Main.vSafeComStatus(4))
