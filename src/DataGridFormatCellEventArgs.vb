@@ -12,7 +12,6 @@ Public Class DataGridFormatCellEventArgs
 
     Public ReadOnly Row As Integer
     Public ReadOnly Column As Integer
-    Public ReadOnly Value As Object
     Public BackBrush As Brush
     Public ForeBrush As Brush
     Public TextFont As Font
@@ -23,6 +22,5 @@ Public Class DataGridFormatCellEventArgs
     Public Sub New(ByVal row As Integer, ByVal column As Integer, ByVal value As Object)
         Me.Row = row
         Me.Column = column
-        Me.Value = value
     End Sub
 End Class

@@ -184,6 +184,25 @@ Public Class CommandTests
         Assert.True(OnUi(Function() Form.Visible))
     End Sub
 
+    <Fact>
+    Public Sub LogoHandsTheVendorAddressToTheDesktopOpener()
+        Started()
+        Dim bin As String = Path.Combine(Path.GetTempPath(), "torlebex-opener")
+        Dim opened As String = Path.Combine(bin, "opened.txt")
+        Directory.CreateDirectory(bin)
+        File.Delete(opened)
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > '" & opened & "'" & vbLf)
+        System.Diagnostics.Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & Path.PathSeparator & searchPath)
+        Try
+            CallForm("ELRONEXLogo_Click", Form.ELRONEXLogo, EventArgs.Empty)
+            WaitFor(Function() File.Exists(opened) AndAlso File.ReadAllText(opened).Trim() = "http://www.vendor.example")
+        Finally
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+        End Try
+    End Sub
+
     Private Shared Function WaitForAbout() As Form
         Dim found As Form = Nothing
         WaitFor(Function()
