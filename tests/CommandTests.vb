@@ -172,7 +172,7 @@ Public Class CommandTests
     Public Sub AboutManualAndExitQuestion()
         Started()
         Begin(Sub() Form.mnuAbout.PerformClick())
-        Dim about As AboutForm = CType(WaitForAbout(), AboutForm)
+        Dim about As AboutForm = CType(Dialog("AboutForm"), AboutForm)
         Assert.False(OnUi(Function() about.Label3.Visible))
         OnUi(Sub() about.Close())
 
@@ -202,14 +202,5 @@ Public Class CommandTests
             Environment.SetEnvironmentVariable("PATH", searchPath)
         End Try
     End Sub
-
-    Private Shared Function WaitForAbout() As Form
-        Dim found As Form = Nothing
-        WaitFor(Function()
-                    found = OnUi(Function() Application.OpenForms.OfType(Of AboutForm)().LastOrDefault(Function(f) f.Visible))
-                    Return found IsNot Nothing
-                End Function)
-        Return found
-    End Function
 
 End Class
