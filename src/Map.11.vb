@@ -130,6 +130,12 @@ Partial Public Class Map
         ' site map.
         AxMap.ActiveMap.PlaceCategories.Visible = 0 'False
 
+        ' Markers in the tray below the picture belong to the layout view; UpdateToxXIcon shows
+        ' them again there. Markers placed on the picture lie under the map.
+        For Each vBox As Control In grpLocations.Controls
+            If vBox.Name Like "Box*" And vBox.Top >= ImageBox.Bottom Then vBox.Visible = False
+        Next
+
         cmdClear.Visible = False
         cmdChange.Visible = False
         cmdZoomIn.Visible = True

@@ -178,8 +178,9 @@ Partial Public Class Map
         ofdEventLogPreviousSession.InitialDirectory = ActionEvent.Instance.LogDirectory
         Dim result As DialogResult = ofdEventLogPreviousSession.ShowDialog()
         If result = DialogResult.OK Then
-            ' The file opens in whatever program the desktop's opener links to its type.
-            System.Diagnostics.Process.Start("xdg-open", ofdEventLogPreviousSession.FileName)
+            ' The file opens in whatever program the desktop's opener links to its type. The path is
+            ' quoted, as the log file names hold spaces.
+            System.Diagnostics.Process.Start("xdg-open", """" & ofdEventLogPreviousSession.FileName & """")
         End If
     End Sub
     Private Sub OnLogChange(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -411,10 +412,10 @@ Partial Public Class Map
 
     End Sub
     Private Sub mnuManual_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuManual.Click
-        ' Any failure to open the manual, such as a missing file or no program for PDF files,
-        ' shows this message.
+        ' A missing manual, or a failure to start the desktop's opener, shows this message.
         On Error GoTo Resume0
-        System.Diagnostics.Process.Start(vAppPath & "TORLEBEXManual.pdf")
+        If Dir(vAppPath & "TORLEBEXManual.pdf") = "" Then GoTo Resume0
+        System.Diagnostics.Process.Start("xdg-open", """" & vAppPath & "TORLEBEXManual.pdf""")
         Exit Sub
 Resume0:
         MessageBox.Show("Electronic copy of the manual is not available on your system. Please contact your Northwind Representative or access it on WWW.SUPPORT.EXAMPLE", "Information")

@@ -502,6 +502,7 @@ Partial Public Class Map
         '
         Me.StatusBar1.CausesValidation = False
         Me.StatusBar1.Dock = System.Windows.Forms.DockStyle.None
+        Me.StatusBar1.ForeColor = System.Drawing.SystemColors.ControlText
         Me.StatusBar1.Location = New System.Drawing.Point(0, 663)
         Me.StatusBar1.Name = "StatusBar1"
         Me.StatusBar1.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.Panel1, Me.Panel2, Me.Panel3, Me.Panel4, Me.Panel5, Me.Panel6, Me.Panel7})
@@ -1742,7 +1743,9 @@ Partial Public Class Map
         '
         'lstEventLog
         '
+        Me.lstEventLog.BackColor = System.Drawing.SystemColors.Window
         Me.lstEventLog.Font = New System.Drawing.Font("Lucida Console", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lstEventLog.ForeColor = System.Drawing.SystemColors.WindowText
         Me.lstEventLog.HorizontalScrollbar = True
         Me.lstEventLog.ItemHeight = 11
         Me.lstEventLog.Items.AddRange(New Object() {"SAMPLE SCREEN ONLY (TO BE RELEASED)", "04/27/05 11:35:04 AM : System Start", "04/27/05 11:35:09 AM : Alpha MTX 1 ONLINE", "04/27/05 11:35:09 AM : Alpha MTX 2 ONLINE", "04/27/05 11:35:09 AM : Alpha MTX 3 ONLINE", "04/27/05 11:35:09 AM : Alpha MTX 4 ONLINE", "04/27/05 11:35:09 AM : Alpha MTX 5 ONLINE"})

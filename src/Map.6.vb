@@ -284,10 +284,12 @@ Partial Public Class Map
                 If i = 16 Then vCommand = frmMap.Box16
 
                 ' Position keys are zero-padded, so unit 7 reads toxx_07/xpos. An empty xpos hides
-                ' that unit's marker. When xpos is set, ypos must be numeric too.
+                ' that unit's marker in its tray slot, the slot Box_MouseUp and cmdClear use. When
+                ' xpos is set, ypos must be numeric too.
                 Select Case XMLRead("torlebex/systems/" & LCase(vProlinx) & "/toxx_" & Format(i, "00") & "/xpos")
                     Case ""
                         vCommand.Visible = False
+                        vCommand.Location = New Point(232 + 16 * ((i - 1) Mod 8), ImageBox.Size.Height + ImageBox.Location.Y + 8 + 16 * ((i - 1) \ 8))
                     Case Else
                         vPointX = CInt(XMLRead("torlebex/systems/" & LCase(vProlinx) & "/toxx_" & Format(i, "00") & "/xpos"))
                         vPointY = CInt(XMLRead("torlebex/systems/" & LCase(vProlinx) & "/toxx_" & Format(i, "00") & "/ypos"))

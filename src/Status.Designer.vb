@@ -93,7 +93,7 @@ Partial Class Status
         Me.Label4.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label4.Location = New System.Drawing.Point(72, 192)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(120, 16)
+        Me.Label4.Size = New System.Drawing.Size(120, 17)
         Me.Label4.TabIndex = 32
         Me.Label4.Text = "Message Stats"
         Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -105,7 +105,7 @@ Partial Class Status
         Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label1.Location = New System.Drawing.Point(16, 80)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(128, 16)
+        Me.Label1.Size = New System.Drawing.Size(128, 17)
         Me.Label1.TabIndex = 33
         Me.Label1.Text = "Model :"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -117,7 +117,7 @@ Partial Class Status
         Me.Label2.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label2.Location = New System.Drawing.Point(16, 104)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(128, 16)
+        Me.Label2.Size = New System.Drawing.Size(128, 17)
         Me.Label2.TabIndex = 34
         Me.Label2.Text = "Firmware :"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -129,7 +129,7 @@ Partial Class Status
         Me.Label6.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label6.Location = New System.Drawing.Point(16, 128)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(128, 16)
+        Me.Label6.Size = New System.Drawing.Size(128, 17)
         Me.Label6.TabIndex = 35
         Me.Label6.Text = "Operating System :"
         Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -141,7 +141,7 @@ Partial Class Status
         Me.Label7.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label7.Location = New System.Drawing.Point(16, 152)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(128, 16)
+        Me.Label7.Size = New System.Drawing.Size(128, 17)
         Me.Label7.TabIndex = 36
         Me.Label7.Text = "Production Run :"
         Me.Label7.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -153,7 +153,7 @@ Partial Class Status
         Me.lblModel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.lblModel.Location = New System.Drawing.Point(152, 80)
         Me.lblModel.Name = "lblModel"
-        Me.lblModel.Size = New System.Drawing.Size(88, 16)
+        Me.lblModel.Size = New System.Drawing.Size(88, 17)
         Me.lblModel.TabIndex = 37
         Me.lblModel.Text = "XXXXXXX"
         Me.lblModel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -165,7 +165,7 @@ Partial Class Status
         Me.lblFirmware.ForeColor = System.Drawing.SystemColors.ControlText
         Me.lblFirmware.Location = New System.Drawing.Point(152, 104)
         Me.lblFirmware.Name = "lblFirmware"
-        Me.lblFirmware.Size = New System.Drawing.Size(88, 16)
+        Me.lblFirmware.Size = New System.Drawing.Size(88, 17)
         Me.lblFirmware.TabIndex = 38
         Me.lblFirmware.Text = "XXXXXXX"
         Me.lblFirmware.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -177,7 +177,7 @@ Partial Class Status
         Me.lblOS.ForeColor = System.Drawing.SystemColors.ControlText
         Me.lblOS.Location = New System.Drawing.Point(152, 128)
         Me.lblOS.Name = "lblOS"
-        Me.lblOS.Size = New System.Drawing.Size(88, 16)
+        Me.lblOS.Size = New System.Drawing.Size(88, 17)
         Me.lblOS.TabIndex = 39
         Me.lblOS.Text = "XXXXXXX"
         Me.lblOS.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -189,7 +189,7 @@ Partial Class Status
         Me.lblProdRun.ForeColor = System.Drawing.SystemColors.ControlText
         Me.lblProdRun.Location = New System.Drawing.Point(152, 152)
         Me.lblProdRun.Name = "lblProdRun"
-        Me.lblProdRun.Size = New System.Drawing.Size(88, 16)
+        Me.lblProdRun.Size = New System.Drawing.Size(88, 17)
         Me.lblProdRun.TabIndex = 40
         Me.lblProdRun.Text = "XXXXXXX"
         Me.lblProdRun.TextAlign = System.Drawing.ContentAlignment.MiddleLeft

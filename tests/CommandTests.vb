@@ -176,6 +176,13 @@ Public Class CommandTests
         Assert.False(OnUi(Function() about.Label3.Visible))
         OnUi(Sub() about.Close())
 
+        Dim manual As String = Path.Combine(AppDir, "TORLEBEXManual.pdf")
+        File.WriteAllText(manual, "%PDF-1.4")
+        Try
+            Assert.Equal({manual}, Opened(Sub() Begin(Sub() Form.mnuManual.PerformClick())))
+        Finally
+            File.Delete(manual)
+        End Try
         Begin(Sub() Form.mnuManual.PerformClick())
         Answer(Dialog("Information"), "OK")
 
@@ -187,20 +194,7 @@ Public Class CommandTests
     <Fact>
     Public Sub LogoHandsTheVendorAddressToTheDesktopOpener()
         Started()
-        Dim bin As String = Path.Combine(Path.GetTempPath(), "torlebex-opener")
-        Dim opened As String = Path.Combine(bin, "opened.txt")
-        Directory.CreateDirectory(bin)
-        File.Delete(opened)
-        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > '" & opened & "'" & vbLf)
-        System.Diagnostics.Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
-        Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", bin & Path.PathSeparator & searchPath)
-        Try
-            CallForm("ELRONEXLogo_Click", Form.ELRONEXLogo, EventArgs.Empty)
-            WaitFor(Function() File.Exists(opened) AndAlso File.ReadAllText(opened).Trim() = "http://www.vendor.example")
-        Finally
-            Environment.SetEnvironmentVariable("PATH", searchPath)
-        End Try
+        Assert.Equal({"http://www.vendor.example"}, Opened(Sub() CallForm("ELRONEXLogo_Click", Form.ELRONEXLogo, EventArgs.Empty)))
     End Sub
 
 End Class

@@ -161,6 +161,25 @@ Public Module Program
         Return list
     End Function
 
+    ''' <summary>Runs the action with a stand-in desktop opener first on PATH; returns the arguments the opener got.</summary>
+    Public Function Opened(ByVal action As System.Action) As String()
+        Dim bin As String = Path.Combine(AppDir, "opener")
+        Dim received As String = Path.Combine(bin, "opened.txt")
+        Directory.CreateDirectory(bin)
+        File.Delete(received)
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "printf '%s\n' ""$@"" > '" & received & ".part' && mv '" & received & ".part' '" & received & "'" & vbLf)
+        System.Diagnostics.Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & Path.PathSeparator & searchPath)
+        Try
+            action()
+            WaitFor(Function() File.Exists(received))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+        End Try
+        Return File.ReadAllLines(received)
+    End Function
+
     ''' <summary>The value the program last saw for an OPC item.</summary>
     Public Function OpcValue(ByVal itemID As String) As String
         Return Kepware.vOPCValue(Handle(itemID))

@@ -61,6 +61,10 @@ Public Class ViewTests
         Dim picture As Rectangle = OnUi(Function() New Rectangle(Form.ImageBox.Location, Form.ImageBox.Size))
         Dim onPicture As New Point(picture.X + 40, picture.Y + 30)
         WaitFor(Function() OnUi(Function() Form.Box2.Visible AndAlso Form.Box2.Location = New Point(248, picture.Bottom + 8) AndAlso Form.Box3.Visible AndAlso Not Form.Box4.Visible))
+        Click(Form.mnuMap)
+        Assert.False(OnUi(Function() Form.Box2.Visible OrElse Form.Box3.Visible))
+        Click(Form.mnuLayout)
+        WaitFor(Function() OnUi(Function() Form.Box2.Visible AndAlso Form.Box3.Visible))
         OnUi(Sub()
                  Form.Box2.Location = onPicture
                  Form.Box3.Location = New Point(picture.Right + 5, picture.Y)
@@ -71,9 +75,13 @@ Public Class ViewTests
         Assert.Equal("", XML.XMLRead("torlebex/systems/prolinx1/toxx_03/xpos"))
         Assert.Equal(New Point(264, picture.Bottom + 8), OnUi(Function() Form.Box3.Location))
 
-        File.Copy("/tmp/Site.jpg", Path.Combine(AppDir, "Site.jpg"), True)
+        Using site As New Bitmap(100, 50)
+            site.Save(Path.Combine(AppDir, "Site.jpg"), Imaging.ImageFormat.Jpeg)
+        End Using
         XML.XMLWrite("torlebex/systems/prolinx1/lastimage", Path.Combine(AppDir, "Site.jpg"))
         CallForm("Prolinx2_Click", Form.Prolinx2, EventArgs.Empty)
+        ' Bravo's unit 2 has no saved place: its marker stands in its tray slot, not at Alpha's spot.
+        Assert.Equal(New Point(248, picture.Bottom + 8), OnUi(Function() Form.Box2.Location))
         OnUi(Sub() Form.Box2.Visible = False)
         Click(Form.mnuAlarmLog)
         CallForm("Prolinx1_Click", Form.Prolinx1, EventArgs.Empty)
@@ -88,6 +96,20 @@ Public Class ViewTests
         Assert.Equal("", XML.XMLRead("torlebex/systems/prolinx1/toxx_02/xpos"))
         Assert.Equal(New Point(248, picture.Bottom + 8), OnUi(Function() Form.Box2.Location))
         Click(Form.mnuMap)
+    End Sub
+
+    <Fact>
+    Public Sub EventLogHistoryHandsTheChosenLogToTheDesktopOpener()
+        Started()
+        Dim logFile As String = Directory.GetFiles(ActionEvent.Instance.LogDirectory, "*.log").Last()
+        Assert.Contains(" ", Path.GetFileName(logFile))
+        Dim args As String() = Opened(Sub()
+                                          Begin(Sub() Form.menuItemViewEventLogHistory.PerformClick())
+                                          Dim chooser As Form = Dialog("View Previous Session Event Logs")
+                                          OnUi(Sub() chooser.Controls.OfType(Of ComboBox)().Single(Function(c) c.Text = "").Text = Path.GetFileName(logFile))
+                                          Answer(chooser, "Open")
+                                      End Sub)
+        Assert.Equal({logFile}, args)
     End Sub
 
     <Fact>
