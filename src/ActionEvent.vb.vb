@@ -61,7 +61,7 @@ Public Class ActionEvent
 #Region "Public Functions / Methods"
     Public Overridable Overloads Sub Dispose() Implements IDisposable.Dispose
         Dispose(True)
-        GC.SuppressFinalize(True)
+        GC.SuppressFinalize(Me)
     End Sub
 
     Protected Overridable Overloads Sub Dispose(ByVal isDisposing As Boolean)
@@ -84,7 +84,7 @@ Public Class ActionEvent
         writer.WriteLine(newLogEntry)
         ' Flushed on every entry so the file holds each line even if the process stops.
         writer.Flush()
-        m_logEntries.Append(newLogEntry)
+        m_logEntries.AppendLine(newLogEntry)
         m_logLastEntry = newLogEntry
         ' Raised after the file write and the field update, so handlers reading LogViewLastEntry
         ' see this entry.

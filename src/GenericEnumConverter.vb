@@ -16,7 +16,8 @@ Imports System.Globalization
 
 ''' <summary>
 ''' Converts enum values to readable text and back. For example, SENSOR_MISSING becomes "Sensor
-''' Missing", and text is turned back into a value by removing its spaces.
+''' Missing", and text is turned back into a value by upper casing it and making its spaces
+''' underscores.
 ''' </summary>
 Public Class GenericEnumConverter
     'Derive a new enum converter class from the original .NET Framework Class
@@ -139,7 +140,7 @@ Public Class GenericEnumConverter
                         ' This skips the character just appended, so the loop does not add it
                         ' again in lower case.
                         i += 1
-                        oNewString.Append(acOriginal(i).ToString().ToUpper())
+                        If i < acOriginal.Length Then oNewString.Append(acOriginal(i).ToString().ToUpper())
                         Exit Select
                     Case Else
                         oNewString.Append(acOriginal(i).ToString().ToLower())
@@ -156,8 +157,8 @@ Public Class GenericEnumConverter
 
     Private Function StringToEnum(ByVal psSource As String) As Object
 
-        'Simply remove the spaces from the string
-        Dim sName As String = psSource.Replace(" ", "")
+        'Upper case the text and turn its spaces back into underscores
+        Dim sName As String = psSource.Replace(" ", "_").ToUpperInvariant()
 
         'Check if the generated result is a valid enum name
         If [Enum].IsDefined(moEnumType, sName) Then

@@ -16,7 +16,7 @@ Public MustInherit Class LoadImages
 
     Public Overridable Overloads Sub Dispose() Implements IDisposable.Dispose
         Dispose(True)
-        GC.SuppressFinalize(True)
+        GC.SuppressFinalize(Me)
     End Sub
 
     Protected Overridable Overloads Sub Dispose( _

@@ -139,12 +139,16 @@ Module Main
         ' vAppPath is joined to the file name without a separator, so it must end with one. The
         ' file is opened and closed on every call, so each line is on disk before Log returns.
         LogFile = File.AppendText(vAppPath & "LOG.TXT")
-        ' Uses a 12-hour clock with an AM/PM suffix.
-        LogStr = Format(Now, "MM/dd/yy hh:mm:ss tt") & " : " & Message
-        LogFile.WriteLine(LogStr)
-        LogFile.Flush()
-        ' An IO failure such as a locked file throws out of Log to the caller.
-        LogFile.Close()
+        Try
+            ' Uses a 12-hour clock with an AM/PM suffix.
+            LogStr = Format(Now, "MM/dd/yy hh:mm:ss tt") & " : " & Message
+            LogFile.WriteLine(LogStr)
+            LogFile.Flush()
+        Finally
+            ' An IO failure such as a locked file throws out of Log to the caller, after the file
+            ' is closed.
+            LogFile.Close()
+        End Try
 
     End Sub
 

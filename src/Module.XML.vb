@@ -29,7 +29,7 @@ ExitFunction:
         Exit Function
 
 XMLFailure:
-        MessageBox.Show("XMLRead Failed with Exception: ", "Error", MessageBoxButtons.OK)
+        MessageBox.Show("XMLRead Failed with Exception: " & Err.Description, "Error", MessageBoxButtons.OK)
         GoTo ExitFunction
 
     End Function
@@ -55,7 +55,7 @@ ExitSub:
         Exit Sub
 
 XMLFailure:
-        MessageBox.Show("XMLWrite Failed with Exception: ", "Error", MessageBoxButtons.OK)
+        MessageBox.Show("XMLWrite Failed with Exception: " & Err.Description, "Error", MessageBoxButtons.OK)
         GoTo ExitSub
 
     End Sub

@@ -122,7 +122,7 @@ Partial Public Class Options
         'ImagePath
         '
         Me.ImagePath.Location = New System.Drawing.Point(80, 24)
-        Me.ImagePath.MaxLength = 6
+        Me.ImagePath.MaxLength = 32767
         Me.ImagePath.Name = "ImagePath"
         Me.ImagePath.Size = New System.Drawing.Size(304, 20)
         Me.ImagePath.TabIndex = 2

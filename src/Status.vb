@@ -38,6 +38,10 @@ Public Class Status
     Private Sub Status_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Stop polling so Tick no longer updates the labels while the form closes.
         PollTimer.Stop()
+        ' The picture loaded for this gateway is let go with the form, so its file is not held.
+        Dim tImage As System.Drawing.Image = ProlinxBox.Image
+        ProlinxBox.Image = Nothing
+        If tImage IsNot Nothing Then tImage.Dispose()
     End Sub
     Private Sub PollTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PollTimer.Tick
         UpdateForm()

@@ -155,16 +155,24 @@ Public Class CommandTests
 
         Begin(Sub() Form.mnuOptions.PerformClick())
         options = CType(Dialog("Options"), Options)
+        Dim folder As String = Path.Combine(AppDir, "Site Pictures")
         OnUi(Sub()
                  options.CycleTime.Value = 6
                  options.LogAll.Checked = True
+                 ' Typed key by key, as the text box takes a user's input.
+                 Dim wndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                 For Each key As Char In folder
+                     wndProc.Invoke(options.ImagePath, {Message.Create(options.ImagePath.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)})
+                 Next
              End Sub)
         CallOn(options, "LogAll_Click", options.LogAll, EventArgs.Empty)
         Assert.True(OnUi(Function() options.LogAlarm.Checked AndAlso options.LogFault.Checked))
         Answer(options, "OK")
         Assert.Equal("6", XML.XMLRead("torlebex/options/cycletime"))
+        Assert.Equal(folder, XML.XMLRead("torlebex/options/imagepath"))
         Assert.Equal(6000, OnUi(Function() Form.CycleTimer.Interval))
         XML.XMLWrite("torlebex/options/cycletime", "5")
+        XML.XMLWrite("torlebex/options/imagepath", "")
         OnUi(Sub() Form.CycleTimer.Interval = 5000)
     End Sub
 

@@ -20,6 +20,14 @@ Public Class StartTests
         End Using
         Assert.Contains("TorleBex Session Initiated", fileText)
         Assert.Contains("SAFECOM: Alpha Active", fileText)
+
+        ' The session's log in memory keeps one entry a line, and each entry's type reads back.
+        Dim entries As String() = ActionEvent.Instance.LogViewAll.ToString().Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+        Dim active As String = entries.First(Function(l) l.EndsWith("SAFECOM: Alpha Active"))
+        Assert.Contains(entries, Function(l) l.EndsWith("TorleBex Session Initiated"))
+        Dim typeText As String = active.Split({" - "}, StringSplitOptions.None)(1).Trim()
+        Assert.Equal("System Init", typeText)
+        Assert.Equal(Action.TypeEnum.SYSTEM_INIT, ComponentModel.TypeDescriptor.GetConverter(GetType(Action.TypeEnum)).ConvertFromString(typeText))
     End Sub
 
 End Class

@@ -100,7 +100,7 @@ Namespace EventLog
         ''' the same device at other levels stay.
         ''' </summary>
         Public Function Update(ByVal valuealarmId As AlarmId, ByVal valueDeviceAlarmStatus As DeviceAlarmStatus) As String
-            Remove(valuealarmId)
+            Update = Remove(valuealarmId)
             Add(valueDeviceAlarmStatus)
         End Function
 

@@ -109,7 +109,7 @@ Namespace EventLog
         ''' status need not carry the same id.
         ''' </summary>
         Public Function Update(ByVal valueDeviceId As DeviceId, ByVal valueDeviceStatus As DeviceBatteryStatus) As String
-            Remove(valueDeviceId)
+            Update = Remove(valueDeviceId)
             Add(valueDeviceStatus)
         End Function
 

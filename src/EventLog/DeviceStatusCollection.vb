@@ -93,7 +93,7 @@ Namespace EventLog
         ''' indexes no longer point at the same entries.
         ''' </summary>
         Public Function Update(ByVal valueDeviceId As DeviceId, ByVal valueDeviceStatus As DeviceStatus) As String
-            Remove(valueDeviceId)
+            Update = Remove(valueDeviceId)
             Add(valueDeviceStatus)
         End Function
 

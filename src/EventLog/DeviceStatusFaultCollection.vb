@@ -99,7 +99,7 @@ Namespace EventLog
         ''' match existed, the later entries move down one index.
         ''' </summary>
         Public Function Update(ByVal valueDeviceId As DeviceFaultId, ByVal valueDeviceStatus As DeviceFaultStatus) As String
-            Remove(valueDeviceId)
+            Update = Remove(valueDeviceId)
             Add(valueDeviceStatus)
         End Function
 

@@ -109,7 +109,7 @@ Namespace EventLog
         ''' positions shift, and the new status need not carry the same id.
         ''' </summary>
         Public Function Update(ByVal valueDeviceId As DeviceId, ByVal valueDeviceStatus As DeviceRSSIStatus) As String
-            Remove(valueDeviceId)
+            Update = Remove(valueDeviceId)
             Add(valueDeviceStatus)
         End Function
 

@@ -72,7 +72,7 @@ Public Class DeviceStatusSensorCollection
     Public Function Update(ByVal valueDeviceId As DeviceId, ByVal valueDeviceStatus As DeviceInitStatus) As String
         ' Removes any earlier entry for the device first, so the new status replaces it and lands
         ' at the end of the list.
-        Remove(valueDeviceId)
+        Update = Remove(valueDeviceId)
         Add(valueDeviceStatus)
     End Function
     Public Structure DeviceInitStatus
