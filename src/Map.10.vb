@@ -530,7 +530,7 @@ Link:
 
         Dim dlg As New TransmitForm()
         dlg.ShowDialog()
-        dlg = Nothing
+        dlg.Dispose()
 
         If data <> "" And command <> "" Then
 
@@ -584,7 +584,7 @@ Link:
         Dim dlg As New Faults(vToxXNum, vInstrumentType(vProlinxNum, vToxXNum))
         vFrozenCounter = 0
         dlg.ShowDialog()
-        dlg = Nothing
+        dlg.Dispose()
         ActionEvent.Instance.Log(Action.TypeEnum.USER_COMMAND, String.Format("SAFECOM: {0} Instrument: {1} - {2} Faults Viewed", FormatSafeComName(vSystemId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum))))
     End Sub
 
@@ -592,7 +592,7 @@ Link:
         Dim dlg As New Details(vToxXNum, vInstrumentType(vProlinxNum, vToxXNum))
         vFrozenCounter = 0
         dlg.ShowDialog()
-        dlg = Nothing
+        dlg.Dispose()
         ActionEvent.Instance.Log(Action.TypeEnum.USER_COMMAND, String.Format("SAFECOM: {0} Instrument: {1} - {2} Details Viewed", FormatSafeComName(vSystemId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum))))
     End Sub
 
@@ -619,8 +619,10 @@ Link:
             'open dialog
             If OpenFileDialog.ShowDialog = DialogResult.OK Then
 
-                'load image
+                'load image, then let go of the one it replaces
+                Dim vOldImage As Image = ImageBox.Image
                 ImageBox.Image = Image.FromFile(OpenFileDialog.FileName)
+                If vOldImage IsNot Nothing Then vOldImage.Dispose()
 
                 'write to database
                 XMLWrite("torlebex/systems/" & LCase(vProlinx) & "/" & "lastimage", OpenFileDialog.FileName)

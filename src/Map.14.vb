@@ -258,7 +258,7 @@ Partial Public Class Map
 
                 ' If not in vStatusCurrentTorleBex collection...Add new DeviceStatus class instance
                 If vKeyExists Then
-                    vDspStatus = vStatusCurrentSensor.CurrentGeneralStatus(vDeviceId)
+                    vDspStatus = vStatusCurrentSensor.CurrentGeneralStatus(vId)
                     If vDspStatus = String.Empty Then
                         ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.INFORMATIONAL, _
                                                  String.Format("SAFECOM: {0} Instrument: {1} - {2} Sensor: {3}", _
@@ -302,8 +302,11 @@ Partial Public Class Map
         If CDbl(vDevSignal(Prolinx, ToxX)) < 80 Then newRssiStatus = DeviceStatusRSSICollection.DeviceRSSIStatus.RSSIStatusId.LOW
 
         Dim vDeviceId As DeviceId
+        ' The system of the gateway given, as the other event log routines work it out: 1 is ALPHA
+        ' to 4 DELTA.
+        Dim vSystemId As DeviceId.SafeComUnitId = CType(Prolinx, DeviceId.SafeComUnitId)
         'DeviceId class instance for Log Event creation
-        Dim vId As DeviceId = New DeviceId(vSystemId, vToxXNum)
+        Dim vId As DeviceId = New DeviceId(vSystemId, ToxX)
         vDeviceId = vId
 
         ' Only log instruments that are enabled
@@ -328,15 +331,15 @@ Partial Public Class Map
                 ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.ERROR, _
                                            String.Format("SAFECOM: {0} Instrument: {1} - {2} at {3} signal strength", _
                                                          FormatSafeComName(vSystemId), _
-                                                         vToxXNum.ToString.PadLeft(2), _
-                                                         InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum)), _
+                                                         ToxX.ToString.PadLeft(2), _
+                                                         InstrumentTypeDescription(vInstrumentType(Prolinx, ToxX)), _
                                                          ToTitleCase(CType(newRssiStatus, [Enum]).ToString)))
             Else
                 ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.SIGNAL_CHANGE, _
                                            String.Format("SAFECOM: {0} Instrument: {1} - {2} at {3} signal strength from {4} signal strength", _
                                                          FormatSafeComName(vSystemId), _
-                                                         vToxXNum.ToString.PadLeft(2), _
-                                                         InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum)), _
+                                                         ToxX.ToString.PadLeft(2), _
+                                                         InstrumentTypeDescription(vInstrumentType(Prolinx, ToxX)), _
                                                          ToTitleCase(CType(newRssiStatus, [Enum]).ToString), _
                                                          ToTitleCase(currentRssiStatus)))
             End If

@@ -191,6 +191,7 @@ Partial Public Class Map
         If lstEventLog.HorizontalScrollbar Then
             g = lstEventLog.CreateGraphics
             stringWidth = g.MeasureString(lstEventLog.Items(lstEventLog.Items.Count - 1).ToString, lstEventLog.Font).Width
+            g.Dispose()
             'since we want to see the complete entry,
             'need to add additional length to the width.  Append 100 to width
             If stringWidth > lstEventLog.HorizontalExtent Then lstEventLog.HorizontalExtent = stringWidth + 100

@@ -245,6 +245,9 @@ Partial Public Class Map
 
         Dim drawformat As New StringFormat
         e.Graphics.DrawString(vString, drawfont, drawbrush, X, Y, drawformat)
+        drawformat.Dispose()
+        drawbrush.Dispose()
+        drawfont.Dispose()
     End Sub
 
 End Class

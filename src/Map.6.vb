@@ -44,7 +44,8 @@ Partial Public Class Map
 
         ' Each check overrides the one before, so the start system is the one after the
         ' highest-numbered disabled system, with 4 wrapping to 1. For example, if only system 2 is
-        ' disabled the start is 3, and if systems 2 and 3 are disabled it is 4.
+        ' disabled the start is 3, and if systems 2 and 3 are disabled it is 4. A start that is
+        ' itself disabled moves on to the next system, so with systems 1 and 4 disabled it is 2.
         If XMLRead("torlebex/systems/prolinx1/enabled") = "NO" Then
             vSafeComStatus(1) = "Disabled"
             vProlinxStart = 2
@@ -64,6 +65,10 @@ Partial Public Class Map
             vSafeComStatus(4) = "Disabled"
             vProlinxStart = 1
         End If
+
+        For i As Integer = 1 To 3
+            If vSafeComStatus(vProlinxStart) = "Disabled" Then vProlinxStart = vProlinxStart Mod 4 + 1
+        Next
 
         ' Restore flags are set for all four systems together.
         If XMLRead("torlebex/options/restoreenabled") = "YES" Then
@@ -231,6 +236,8 @@ Partial Public Class Map
 
         Dim vLastView As String
         Dim vLastImage As String
+        ' The picture shown so far is let go once the new one is in place.
+        Dim vOldImage As System.Drawing.Image = frmMap.ImageBox.Image
 
         ' Only the exact value "NO" loads the default image and map. Any other value restores the
         ' system's saved view and map.
@@ -300,6 +307,7 @@ Partial Public Class Map
                 End Select
             Next
         End If
+        If vOldImage IsNot Nothing AndAlso vOldImage IsNot frmMap.ImageBox.Image Then vOldImage.Dispose()
 
         vToxXNum = 0
 
@@ -314,10 +322,11 @@ Partial Public Class Map
 
 continue_:
 
-        ' Only COM errors, such as those raised by the map control, resume at the statement after
-        ' the failing one. Any other error, for example a non-numeric poll time or unit position,
-        ' skips every remaining step and leaves the timers stopped.
-        If TypeOf Err.GetException() Is System.Runtime.InteropServices.COMException Then
+        ' An error, such as one raised by the map control, a non-numeric poll time or unit position
+        ' or a missing image file, is written to LOG.TXT and the change resumes at the statement
+        ' after the failing one, so the rest of the change still takes place and the timers restart.
+        If Err.Number <> 0 Then
+            Call Log("System Change Error: " & Err.Description)
             Resume Next
         End If
 

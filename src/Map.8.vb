@@ -128,7 +128,8 @@ Partial Public Class Map
             ' Raw values below 75 are a percentage, rounded down to the bar steps. Values of 200
             ' and above use a second scale: 200-209 gives 0, 210-224 gives 25, 225-249 gives 50,
             ' 250-274 gives 75. Everything else, including 75-199 and 275 up, shows 100. For
-            ' example, 230 gives 50.
+            ' example, 230 gives 50. An empty reading leaves the bar, pictures and label as they
+            ' were.
             If vDevBattery(vProlinxNum, vIndex) <> "" Then
                 If CInt(vDevBattery(vProlinxNum, vIndex)) < 10 Then
                     Battery.Value = 0
@@ -149,29 +150,29 @@ Partial Public Class Map
                 Else
                     Battery.Value = 100
                 End If
-            End If
-            ' The picture thresholds differ from the bar steps: below 25 is low, below 35 is mid,
-            ' and anything else is normal. A value of 200 or more therefore always shows the
-            ' normal picture.
-            If CInt(vDevBattery(vProlinxNum, vIndex)) < 25 Then
-                BatteryLowPic.Visible = True
-                BatteryMidPic.Visible = False
-                BatteryPic.Visible = False
-            ElseIf CInt(vDevBattery(vProlinxNum, vIndex)) < 35 Then
-                BatteryMidPic.Visible = True
-                BatteryPic.Visible = False
-                BatteryLowPic.Visible = False
-            Else
-                BatteryPic.Visible = True
-                BatteryLowPic.Visible = False
-                BatteryMidPic.Visible = False
-            End If
-            ' A value over 100 is labelled "Line Power", so a unit on the 200+ scale reads as line
-            ' powered.
-            If CInt(vDevBattery(vProlinxNum, vIndex)) > 100 Then
-                Label1.Text = "Line Power"
-            Else
-                Label1.Text = "Power"
+                ' The picture thresholds differ from the bar steps: below 25 is low, below 35 is
+                ' mid, and anything else is normal. A value of 200 or more therefore always shows
+                ' the normal picture.
+                If CInt(vDevBattery(vProlinxNum, vIndex)) < 25 Then
+                    BatteryLowPic.Visible = True
+                    BatteryMidPic.Visible = False
+                    BatteryPic.Visible = False
+                ElseIf CInt(vDevBattery(vProlinxNum, vIndex)) < 35 Then
+                    BatteryMidPic.Visible = True
+                    BatteryPic.Visible = False
+                    BatteryLowPic.Visible = False
+                Else
+                    BatteryPic.Visible = True
+                    BatteryLowPic.Visible = False
+                    BatteryMidPic.Visible = False
+                End If
+                ' A value over 100 is labelled "Line Power", so a unit on the 200+ scale reads as
+                ' line powered.
+                If CInt(vDevBattery(vProlinxNum, vIndex)) > 100 Then
+                    Label1.Text = "Line Power"
+                Else
+                    Label1.Text = "Power"
+                End If
             End If
         End If
         ' Reset to the normal signal box first. An offline unit or an empty reading then never
@@ -197,10 +198,9 @@ Partial Public Class Map
                 Else
                     Signal.Value = 100
                 End If
+                UpdateRSSIEventLog(vProlinxNum, vIndex)
             End If
         End If
-
-        UpdateRSSIEventLog(vProlinxNum, vToxXNum)
 
         ' While the unit hibernates, the fault rows stay cleared.
         If vDevHibernate(vProlinxNum, vIndex) = False Then

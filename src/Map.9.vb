@@ -66,9 +66,14 @@ Partial Public Class Map
 
 ' The normal path also reaches this label. With no error pending the test is false and the sub
 ' ends. A NullReferenceException, such as a pin lookup returning Nothing, resumes at the following
-' statement. Any other error ends the sub without running the remaining steps.
+' statement. Any other error ends the sub without running the remaining steps, and clears the
+' last-known position so that LocatePin tries the pin again on the next poll.
 Errorhandler:
         If TypeOf Err.GetException Is NullReferenceException Then Resume Next
+        If Err.Number <> 0 Then
+            vLong2(Strings.Right(vProlinx, 1), Strings.Right(ToxX, 2)) = 0
+            vLat2(Strings.Right(vProlinx, 1), Strings.Right(ToxX, 2)) = 0
+        End If
 
     End Sub
     '---------------------------------------------------------------------------
@@ -306,8 +311,8 @@ Errorhandler:
                 vDisEn(Strings.Right(ToxX, 2)) = "Disabled"
             Else
                 ' During a communication error the position is not checked and the pin is removed,
-                ' but the unit still counts as enabled. The stored last-known position keeps its
-                ' old values while this lasts.
+                ' but the unit still counts as enabled. RemovePin clears the stored last-known
+                ' position, so the pin is placed again once the unit reports.
                 If vToxXStatus(vProlinxNum, ToxXNumber) <> "Comm Error" And vToxXStatus(vProlinxNum, ToxXNumber) <> "ENet Error" Then
                     LocatePin(ToxX)
                 End If

@@ -32,6 +32,20 @@ Public Class CommandTests
         CallForm("Prolinx3_Click", Form.Prolinx3, EventArgs.Empty)
         OnUi(Sub() Main.vSafeComStatus(3) = "Enabled")
         Assert.Equal("Prolinx1", Main.vProlinx)
+
+        ' A poll time that is not a number is logged, and the rest of the change still takes place.
+        XML.XMLWrite("torlebex/options/polltime", "x")
+        Try
+            CallForm("Prolinx2_Click", Form.Prolinx2, EventArgs.Empty)
+            Assert.Equal("Bravo System", OnUi(Function() Form.SystemName.Text))
+            Assert.True(OnUi(Function() Form.DwellTimer.Enabled AndAlso Form.CycleTimer.Enabled AndAlso Form.UpdateTimer.Enabled))
+        Finally
+            XML.XMLWrite("torlebex/options/polltime", "2")
+            CallForm("Prolinx1_Click", Form.Prolinx1, EventArgs.Empty)
+        End Try
+        Using reader As New StreamReader(New FileStream(Path.Combine(AppDir, "LOG.TXT"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Assert.Contains("System Change Error", reader.ReadToEnd())
+        End Using
     End Sub
 
     <Fact>

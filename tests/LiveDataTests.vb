@@ -48,6 +48,18 @@ Public Class LiveDataTests
             Click(Form.mnuToxXUnit1BatteryHigh)
             WaitForLine(from, "Battery Change", "Alpha Instrument:  1", "at Normal power from Middle power")
             WaitFor(Function() OnUi(Function() Form.Battery.Value = 100 AndAlso Form.BatteryPic.Visible))
+
+            ' A unit that reports no battery reading yet keeps the bar and picture it had.
+            OnUi(Sub()
+                     Dim reading As String = Main.vDevBattery(1, 1)
+                     Main.vDevBattery(1, 1) = ""
+                     Try
+                         CallForm("UpdateDetails")
+                     Finally
+                         Main.vDevBattery(1, 1) = reading
+                     End Try
+                 End Sub)
+            Assert.True(OnUi(Function() Form.Battery.Value = 100 AndAlso Form.BatteryPic.Visible))
         Finally
             ResumeCycle()
         End Try

@@ -181,4 +181,33 @@ Public Class RulesTests
         Assert.EndsWith("Delta Instrument: 16 - SAFEMTX to Disabled from Normal", lines(2))
     End Sub
 
+    <Fact>
+    Public Sub SignalAndSensorTypeChangesAreLoggedForTheInstrumentGiven()
+        Started()
+        Dim lines As String() = Nothing
+        OnUi(Sub()
+                 Reset()
+                 Status()
+                 Dim from As Integer = Form.lstEventLog.Items.Count
+                 Dim signal As String = Main.vDevSignal(4, 16)
+                 Dim type As String = Main.vDevType(4, 16, 2)
+                 Main.vDevSignal(4, 16) = "50"
+                 CallForm("UpdateRSSIEventLog", 4, 16)
+                 Main.vDevSignal(4, 16) = "90"
+                 CallForm("UpdateRSSIEventLog", 4, 16)
+                 Main.vDevType(4, 16, 2) = "Cl2"
+                 CallForm("UpdateSensorEventLog", 4, 16)
+                 Main.vDevType(4, 16, 2) = "NH3"
+                 CallForm("UpdateSensorEventLog", 4, 16)
+                 lines = Form.lstEventLog.Items.Cast(Of Object)().Skip(from).Select(Function(o) o.ToString()).ToArray()
+                 Main.vDevSignal(4, 16) = signal
+                 Main.vDevType(4, 16, 2) = type
+                 Reset()
+                 Main.vDevPollCmdEnable(4, 16) = "0"
+                 Status()
+             End Sub)
+        Assert.Contains(lines, Function(l) l.EndsWith("Delta Instrument: 16 - SAFEMTX at Good signal strength from Low signal strength"))
+        Assert.Contains(lines, Function(l) l.EndsWith("Delta Instrument: 16 - SAFEMTX Sensor: 2 Type: NH3 from Cl2"))
+    End Sub
+
 End Class

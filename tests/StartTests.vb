@@ -30,4 +30,39 @@ Public Class StartTests
         Assert.Equal(Action.TypeEnum.SYSTEM_INIT, ComponentModel.TypeDescriptor.GetConverter(GetType(Action.TypeEnum)).ConvertFromString(typeText))
     End Sub
 
+    <Fact>
+    Public Sub StartWithAlphaAndDeltaDisabledActivatesBravo()
+        ' A second copy of the program, started as the README starts it, with its own settings.
+        Dim program As String = Path.Combine(AppDir, "..", "..", "..", "..", "src")
+        Dim copy As String = Path.Combine(AppDir, "DisabledStart")
+        If Directory.Exists(copy) Then Directory.Delete(copy, True)
+        Directory.CreateDirectory(copy)
+        For Each built As String In Directory.GetFiles(Path.Combine(program, "bin", "Debug", "net48"))
+            File.Copy(built, Path.Combine(copy, Path.GetFileName(built)))
+        Next
+        Dim settings As New System.Xml.XmlDocument()
+        settings.Load(Path.Combine(program, "Content", "torlebex.xml"))
+        settings.SelectSingleNode("torlebex/systems/prolinx1/enabled").InnerText = "NO"
+        settings.SelectSingleNode("torlebex/systems/prolinx4/enabled").InnerText = "NO"
+        settings.Save(Path.Combine(copy, "torlebex.xml"))
+
+        Dim active As String = Nothing
+        Using running As Diagnostics.Process = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("mono", """" & Path.Combine(copy, "Torlebex.exe") & """") With {.UseShellExecute = False})
+            Try
+                WaitFor(Function()
+                            If Not Directory.Exists(Path.Combine(copy, "Log")) Then Return False
+                            For Each logFile As String In Directory.GetFiles(Path.Combine(copy, "Log"))
+                                Using reader As New StreamReader(New FileStream(logFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+                                    active = reader.ReadToEnd().Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault(Function(l) l.EndsWith(" Active"))
+                                End Using
+                            Next
+                            Return active IsNot Nothing
+                        End Function, 120)
+            Finally
+                running.Kill()
+            End Try
+        End Using
+        Assert.EndsWith("SAFECOM: Bravo Active", active)
+    End Sub
+
 End Class
