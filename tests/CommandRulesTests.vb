@@ -15,9 +15,7 @@ Public Class CommandRulesTests
              End Sub)
         Assert.Equal("0", OpcValue("Prolinx1.Tags.ToxX_09_Write_Address"))
         Assert.Equal("0", OpcValue("Prolinx3.Tags.ToxX_07_Message"))
-        Using reader As New StreamReader(New FileStream(Path.Combine(AppDir, "LOG.TXT"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Assert.Contains("Tag Prolinx1.Tags.ToxX_01_Nothing Not Found to Write", reader.ReadToEnd())
-        End Using
+        Assert.Contains("Tag Prolinx1.Tags.ToxX_01_Nothing Not Found to Write", SharedText(Path.Combine(AppDir, "LOG.TXT")))
     End Sub
 
     <Fact>

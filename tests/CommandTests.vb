@@ -43,9 +43,7 @@ Public Class CommandTests
             XML.XMLWrite("torlebex/options/polltime", "2")
             CallForm("Prolinx1_Click", Form.Prolinx1, EventArgs.Empty)
         End Try
-        Using reader As New StreamReader(New FileStream(Path.Combine(AppDir, "LOG.TXT"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            Assert.Contains("System Change Error", reader.ReadToEnd())
-        End Using
+        Assert.Contains("System Change Error", SharedText(Path.Combine(AppDir, "LOG.TXT")))
     End Sub
 
     <Fact>

@@ -180,6 +180,13 @@ Public Module Program
         Return File.ReadAllLines(received)
     End Function
 
+    ''' <summary>The text of a file the program still holds open for writing.</summary>
+    Public Function SharedText(ByVal file As String) As String
+        Using reader As New StreamReader(New FileStream(file, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return reader.ReadToEnd()
+        End Using
+    End Function
+
     ''' <summary>The value the program last saw for an OPC item.</summary>
     Public Function OpcValue(ByVal itemID As String) As String
         Return Kepware.vOPCValue(Handle(itemID))

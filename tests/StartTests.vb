@@ -14,10 +14,7 @@ Public Class StartTests
         Dim lines As String() = EventLogLines()
         Assert.Contains(lines, Function(l) l.Contains("TorleBex Session Initiated"))
         Dim logFile As String = Directory.GetFiles(ActionEvent.Instance.LogDirectory).OrderBy(Function(f) File.GetCreationTime(f)).Last()
-        Dim fileText As String
-        Using reader As New StreamReader(New FileStream(logFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-            fileText = reader.ReadToEnd()
-        End Using
+        Dim fileText As String = SharedText(logFile)
         Assert.Contains("TorleBex Session Initiated", fileText)
         Assert.Contains("SAFECOM: Alpha Active", fileText)
 
@@ -52,9 +49,7 @@ Public Class StartTests
                 WaitFor(Function()
                             If Not Directory.Exists(Path.Combine(copy, "Log")) Then Return False
                             For Each logFile As String In Directory.GetFiles(Path.Combine(copy, "Log"))
-                                Using reader As New StreamReader(New FileStream(logFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-                                    active = reader.ReadToEnd().Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault(Function(l) l.EndsWith(" Active"))
-                                End Using
+                                active = SharedText(logFile).Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault(Function(l) l.EndsWith(" Active"))
                             Next
                             Return active IsNot Nothing
                         End Function, 120)
