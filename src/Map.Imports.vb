@@ -8,6 +8,13 @@ Imports Microsoft.Win32
 Imports MapPoint
 Imports TorleBexEnums
 Imports C1.Win.C1Sizer
+Imports CommDriver.General
+Imports CommDriver.Units
+Imports CommDriver.Devices
+Imports CommDriver.Com
+Imports System.IO.Ports
+Imports System.Data.Sql
+Imports Torlebex.EnvironIQ
 
 #End Region
 

@@ -1,4 +1,0 @@
-Partial Public Class Map
-    Inherits System.Windows.Forms.Form
-
-End Class
