@@ -540,19 +540,19 @@ Link:
 
             ' Only these four command and data pairs are logged. Other commands are written but
             ' not logged.
-            If command = "34" And data = "1" Then
+            If command = ACKNOWLEDGE_COMMAND And data = "1" Then
 
                 ActionEvent.Instance.Log(Action.TypeEnum.USER_COMMAND, String.Format("SAFECOM: {0} Instrument: {1} - {2} Acknowledge Sent", FormatSafeComName(vSystemId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum))))
 
-            ElseIf command = "27" And data = "1" Then
+            ElseIf command = SHUTDOWN_COMMAND And data = "1" Then
 
                 ActionEvent.Instance.Log(Action.TypeEnum.USER_COMMAND, String.Format("SAFECOM: {0} Instrument: {1} - {2} Shutdown Sent", FormatSafeComName(vSystemId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum))))
 
-            ElseIf command = "29" And data = "1" Then
+            ElseIf command = HIBERNATE_COMMAND And data = "1" Then
 
                 ActionEvent.Instance.Log(Action.TypeEnum.USER_COMMAND, String.Format("SAFECOM: {0} Instrument: {1} - {2} Sleep Sent", FormatSafeComName(vSystemId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum))))
 
-            ElseIf command = "29" And data = "0" Then
+            ElseIf command = WAKEUP_COMMAND And data = "0" Then
 
                 ActionEvent.Instance.Log(Action.TypeEnum.USER_COMMAND, String.Format("SAFECOM: {0} Instrument: {1} - {2} Wake up Sent", FormatSafeComName(vSystemId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum))))
 

@@ -150,14 +150,14 @@ Partial Public Class Map
                 Else
                     Battery.Value = 100
                 End If
-                ' The picture thresholds differ from the bar steps: below 25 is low, below 35 is
-                ' mid, and anything else is normal. A value of 200 or more therefore always shows
-                ' the normal picture.
-                If CInt(vDevBattery(vProlinxNum, vIndex)) < 25 Then
+                ' The picture thresholds differ from the bar steps: below BATT_LOW is low, below
+                ' BATT_MID is mid, and anything else is normal. A value of 200 or more therefore
+                ' always shows the normal picture.
+                If CInt(vDevBattery(vProlinxNum, vIndex)) < BATT_LOW Then
                     BatteryLowPic.Visible = True
                     BatteryMidPic.Visible = False
                     BatteryPic.Visible = False
-                ElseIf CInt(vDevBattery(vProlinxNum, vIndex)) < 35 Then
+                ElseIf CInt(vDevBattery(vProlinxNum, vIndex)) < BATT_MID Then
                     BatteryMidPic.Visible = True
                     BatteryPic.Visible = False
                     BatteryLowPic.Visible = False

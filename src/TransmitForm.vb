@@ -10,17 +10,17 @@ Public Class TransmitForm
     Private Sub TransmitOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TransmitOK.Click
         If RadioButton1.Checked Then
             frmMap.data = "1"
-            frmMap.command = "34"
+            frmMap.command = ACKNOWLEDGE_COMMAND
         ElseIf RadioButton2.Checked Then
             frmMap.data = "1"
-            frmMap.command = "27"
+            frmMap.command = SHUTDOWN_COMMAND
         ElseIf RadioButton3.Checked Then
             frmMap.data = "1"
-            frmMap.command = "29"
+            frmMap.command = HIBERNATE_COMMAND
         ElseIf RadioButton4.Checked Then
             ' Wake up shares command 29 with Sleep; data 0 instead of 1 tells them apart.
             frmMap.data = "0"
-            frmMap.command = "29"
+            frmMap.command = WAKEUP_COMMAND
         Else
             frmMap.data = ""
             frmMap.command = ""
