@@ -26,7 +26,7 @@ Public Class Faults
     Private vDataTable As New DataTable("ToxXFaults")
     Private ReadOnly m_instrumentTypeId As Utils.InstrumentType
 
-    Private Sub Details_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Faults_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The columns must exist before UpdateDataGrid writes rows, and the timer starts only once
         ' the grid holds its first data.
         FormatDataGrid()
@@ -165,25 +165,25 @@ Public Class Faults
     End Sub
 
     ''' <summary>
-    ''' Called for each cell as it is painted. Grid row c and column r + 1 take the status
-    ''' vGridStatus2(c, r), so c covers the heading row plus six sensors and r covers the five fault
-    ''' columns.
+    ''' Called for each cell as it is painted. The cell in row and column col + 1 takes the status
+    ''' vGridStatus2(row, col), so row covers the heading row plus six sensors and col covers the
+    ''' five fault columns.
     ''' </summary>
     Private Sub FormatGridRow(ByVal sender As Object, ByVal e As DataGridFormatCellEventArgs)
         Dim fg As Brush
         Dim bg As Brush
 
-        For c As Integer = 0 To 6
-            For r As Integer = 0 To 4
-                If vGridStatus2(c, r) = "" Then
+        For row As Integer = 0 To 6
+            For col As Integer = 0 To 4
+                If vGridStatus2(row, col) = "" Then
                     fg = Brushes.LightGray
                     bg = Brushes.LightGray
                 End If
-                If vGridStatus2(c, r) = "Fault" Then
+                If vGridStatus2(row, col) = "Fault" Then
                     fg = Brushes.White
                     bg = Brushes.Blue
                 End If
-                If e.Row = c And e.Column = r + 1 Then
+                If e.Row = row And e.Column = col + 1 Then
                     e.ForeBrush = fg
                     e.BackBrush = bg
                 End If

@@ -564,105 +564,105 @@ Module Kepware
     End Sub
 
     Public Sub KepwareUpdateAll(ByVal vValue As Object, ByVal vHandle As Object)
-        Dim TCount As Integer
+        Dim NameStart As Integer
         Dim InstTag As String
-        Dim ToxX As Integer
-        Dim gas As Integer
-        Dim X As Integer
+        Dim ProlinxNum As Integer
+        Dim ToxXNum As Integer
+        Dim SensorNum As Integer
         Dim vBattery As Integer
 
         ' Offsets into a name such as "Prolinx1.Tags.ToxX_05_Sensor3_Gas_Value": character 8 is
         ' the gateway (1), characters 20–21 the detector (5) and character 29 the sensor (3).
         ' Names start at 23 for detector tags and at 31 for sensor tags.
-        TCount = 23
-        ToxX = CType(Mid(vOPCItemID(vHandle), 8, 1), Integer) ' Prolinx 1-4
-        gas = CType(Mid(vOPCItemID(vHandle), 20, 2), Integer) ' ToxX number (1-16)
+        NameStart = 23
+        ProlinxNum = CType(Mid(vOPCItemID(vHandle), 8, 1), Integer) ' Prolinx 1-4
+        ToxXNum = CType(Mid(vOPCItemID(vHandle), 20, 2), Integer) ' ToxX number (1-16)
 
         If InStr(vOPCItemID(vHandle), "Sensor") Then ' gas sensor number (1-6)
-            X = CType(Mid(vOPCItemID(vHandle), 29, 1), Integer)
-            TCount = 31
+            SensorNum = CType(Mid(vOPCItemID(vHandle), 29, 1), Integer)
+            NameStart = 31
 
             If InStr(vOPCItemID(vHandle), "_ALARM") Then ' gas sensor number (1-6)
-                X = CType(Mid(vOPCItemID(vHandle), 29, 1), Integer)
-                TCount = 31
+                SensorNum = CType(Mid(vOPCItemID(vHandle), 29, 1), Integer)
+                NameStart = 31
             End If
         End If
 
-        InstTag = Mid(vOPCItemID(vHandle), TCount)
+        InstTag = Mid(vOPCItemID(vHandle), NameStart)
 
         ' Matching is exact, so "Alarm1" and "Alarm1_SP" stay separate. Names not listed here,
         ' such as Message or Alarm, are ignored.
         Select Case InstTag
             Case "Device_Fault"
-                vDevFaultMainPower(1, ToxX, gas) = CStr(vValue)
+                vDevFaultMainPower(1, ProlinxNum, ToxXNum) = CStr(vValue)
 
             Case "Hibernate"
-                vDevHibernate(ToxX, gas) = CBool(vValue)
+                vDevHibernate(ProlinxNum, ToxXNum) = CBool(vValue)
 
             Case "Device_Type"
-                vInstrumentType(ToxX, gas) = CType(vValue, Utils.InstrumentType)
+                vInstrumentType(ProlinxNum, ToxXNum) = CType(vValue, Utils.InstrumentType)
 
             Case "RSSI"
-                vDevSignal(ToxX, gas) = CStr(vValue)
+                vDevSignal(ProlinxNum, ToxXNum) = CStr(vValue)
 
             Case "Main_Power_Fault"
-                vDevFaultMainPower(0, ToxX, gas) = CStr(vValue)
+                vDevFaultMainPower(0, ProlinxNum, ToxXNum) = CStr(vValue)
 
             Case "Alarm_Ack"
-                vDevAlarmAck(ToxX, gas) = CStr(vValue)
+                vDevAlarmAck(ProlinxNum, ToxXNum) = CStr(vValue)
 
             Case "Poll_Cmd_Error"
-                vDevPollCmdError(ToxX, gas) = CStr(vValue)
+                vDevPollCmdError(ProlinxNum, ToxXNum) = CStr(vValue)
 
             Case "Longitude_Degrees"
-                vLongitude(ToxX, gas) = CDbl(vValue)
+                vLongitude(ProlinxNum, ToxXNum) = CDbl(vValue)
 
             Case "Latitude_Degrees"
-                vLatitude(ToxX, gas) = CDbl(vValue)
+                vLatitude(ProlinxNum, ToxXNum) = CDbl(vValue)
 
             Case "Poll_Cmd_Enable"
-                vDevPollCmdEnable(ToxX, gas) = CStr(vValue)
+                vDevPollCmdEnable(ProlinxNum, ToxXNum) = CStr(vValue)
 
             Case "Gas_Label"
-                vDevType(ToxX, gas, X) = EnumGasLabel(CStr(vValue))
+                vDevType(ProlinxNum, ToxXNum, SensorNum) = EnumGasLabel(CStr(vValue))
 
             Case "Units"
-                vDevUnits(ToxX, gas, X) = EnumUnits(CStr(vValue))
+                vDevUnits(ProlinxNum, ToxXNum, SensorNum) = EnumUnits(CStr(vValue))
 
             Case "Gas_Min"
-                vDevMin(ToxX, gas, X) = EnumGasValue(CStr(vValue))
+                vDevMin(ProlinxNum, ToxXNum, SensorNum) = EnumGasValue(CStr(vValue))
 
             Case "Gas_Max"
-                vDevMax(ToxX, gas, X) = EnumGasValue(CStr(vValue))
+                vDevMax(ProlinxNum, ToxXNum, SensorNum) = EnumGasValue(CStr(vValue))
 
             Case "Gas_Avg"
-                vDevAvg(ToxX, gas, X) = EnumGasValue(CStr(vValue))
+                vDevAvg(ProlinxNum, ToxXNum, SensorNum) = EnumGasValue(CStr(vValue))
 
             Case "Alarm1_SP"
-                vDevAlm1(ToxX, gas, X) = EnumGasValue(CStr(vValue))
+                vDevAlm1(ProlinxNum, ToxXNum, SensorNum) = EnumGasValue(CStr(vValue))
 
             Case "Alarm2_SP"
-                vDevAlm2(ToxX, gas, X) = EnumGasValue(CStr(vValue))
+                vDevAlm2(ProlinxNum, ToxXNum, SensorNum) = EnumGasValue(CStr(vValue))
 
             Case "Alarm3_SP"
-                vDevAlm3(ToxX, gas, X) = EnumGasValue(CStr(vValue))
+                vDevAlm3(ProlinxNum, ToxXNum, SensorNum) = EnumGasValue(CStr(vValue))
 
             Case "Gas_Value"
-                vDevValue(ToxX, gas, X) = CStr(vValue)
+                vDevValue(ProlinxNum, ToxXNum, SensorNum) = CStr(vValue)
                 ' Stores "True" or "False" text, and a -99 reading marks a general fault.
-                vDevFaultType(ToxX, gas, X, GEN_FAULT) = CStr(InStr(CStr(vValue), "-99") > 0)
+                vDevFaultType(ProlinxNum, ToxXNum, SensorNum, GEN_FAULT) = CStr(InStr(CStr(vValue), "-99") > 0)
 
             Case "Missing"
-                vDevFaultType(ToxX, gas, X, MISSING_FAULT) = CStr(vValue)
+                vDevFaultType(ProlinxNum, ToxXNum, SensorNum, MISSING_FAULT) = CStr(vValue)
 
             Case "Power_Fault"
-                vDevFaultType(ToxX, gas, X, POWER_FAULT) = CStr(vValue)
+                vDevFaultType(ProlinxNum, ToxXNum, SensorNum, POWER_FAULT) = CStr(vValue)
 
             Case "Cal_Fault"
-                vDevFaultType(ToxX, gas, X, CAL_FAULT) = CStr(vValue)
+                vDevFaultType(ProlinxNum, ToxXNum, SensorNum, CAL_FAULT) = CStr(vValue)
 
             Case "EOL"
-                vDevFaultType(ToxX, gas, X, EOL_FAULT) = CStr(vValue)
+                vDevFaultType(ProlinxNum, ToxXNum, SensorNum, EOL_FAULT) = CStr(vValue)
 
             Case "Battery"
                 ' ToxX battery power is stored in Percentages of Master Battery Voltage
@@ -673,41 +673,41 @@ Module Kepware
                     vBattery = CInt(vValue)
 
                     If vBattery < 10 Then
-                        vDevBattery(ToxX, gas) = CStr(0)
+                        vDevBattery(ProlinxNum, ToxXNum) = CStr(0)
 
                     ElseIf vBattery < 25 Then
-                        vDevBattery(ToxX, gas) = CStr(25)
+                        vDevBattery(ProlinxNum, ToxXNum) = CStr(25)
 
                     ElseIf vBattery < 50 Then
-                        vDevBattery(ToxX, gas) = CStr(50)
+                        vDevBattery(ProlinxNum, ToxXNum) = CStr(50)
 
                     ElseIf vBattery < 75 Then
-                        vDevBattery(ToxX, gas) = CStr(75)
+                        vDevBattery(ProlinxNum, ToxXNum) = CStr(75)
 
                     Else
-                        vDevBattery(ToxX, gas) = CStr(100)
+                        vDevBattery(ProlinxNum, ToxXNum) = CStr(100)
                     End If
                 Else
                     ' An empty reading clears the stored level.
-                    vDevBattery(ToxX, gas) = Nothing
+                    vDevBattery(ProlinxNum, ToxXNum) = Nothing
                 End If
 
             Case "Alarm1"
-                vDevStatus(ToxX, gas, X, 1) = CStr(vValue)
+                vDevStatus(ProlinxNum, ToxXNum, SensorNum, 1) = CStr(vValue)
 
             Case "Alarm2"
-                vDevStatus(ToxX, gas, X, 2) = CStr(vValue)
+                vDevStatus(ProlinxNum, ToxXNum, SensorNum, 2) = CStr(vValue)
 
             Case "Alarm3"
-                vDevStatus(ToxX, gas, X, 3) = CStr(vValue)
+                vDevStatus(ProlinxNum, ToxXNum, SensorNum, 3) = CStr(vValue)
 
             Case "Disable"
                 ' Slot 0 is cleared only if it holds "Disable", so other text there survives a
                 ' False value.
                 If vValue = "True" Then
-                    vDevStatus(ToxX, gas, X, 0) = "Disable"
-                ElseIf vDevStatus(ToxX, gas, X, 0) = "Disable" Then
-                    vDevStatus(ToxX, gas, X, 0) = Nothing
+                    vDevStatus(ProlinxNum, ToxXNum, SensorNum, 0) = "Disable"
+                ElseIf vDevStatus(ProlinxNum, ToxXNum, SensorNum, 0) = "Disable" Then
+                    vDevStatus(ProlinxNum, ToxXNum, SensorNum, 0) = Nothing
                 End If
 
         End Select

@@ -120,7 +120,7 @@ Partial Public Class Map
         Dim vDspStatus As String = ""
         Dim vId As DeviceId
         Dim vKey As DeviceStatusCollection.DeviceStatus
-        Dim vKeyExists As Boolean
+        Dim vChanged As Boolean
         ' This local hides the form's vSystemId field, which stays unchanged.
         Dim vSystemId As DeviceId.SafeComUnitId
 
@@ -145,18 +145,18 @@ Partial Public Class Map
         vKey = New DeviceStatusCollection.DeviceStatus(vId, vToxXStatus(vProlinxNum, toxXNumber))
 
         'Check hash table for a matching entry
-        vKeyExists = False
-        ' Despite its name, vKeyExists ends True only when the new device-and-status pair is not
-        ' stored, meaning the status is new or has changed.
+        vChanged = False
+        ' vChanged ends True only when the new device-and-status pair is not stored, meaning the
+        ' status is new or has changed.
         If vStatusCurrentSafeCom.Contains(vKey) Then
             'Yes, the key exists
         Else
             'No, key does not exist
-            vKeyExists = True
+            vChanged = True
         End If
 
         ' If not in vStatusCurrentSafeCom collection...Add new DeviceStatus class instance
-        If vKeyExists Then
+        If vChanged Then
             ' The previous status must be read before the Update below replaces it. An empty
             ' string marks the first status seen for this instrument.
             vDspStatus = vStatusCurrentSafeCom.CurrentGeneralStatus(vDeviceId)
@@ -205,7 +205,7 @@ Partial Public Class Map
         Dim vDisableKey As DeviceStatusCollection.DeviceStatus
         Dim vEnetErrorKey As DeviceStatusCollection.DeviceStatus
         Dim vCommErrorKey As DeviceStatusCollection.DeviceStatus
-        Dim vKeyExists As Boolean
+        Dim vChanged As Boolean
         Dim vSystemId As DeviceId.SafeComUnitId
         Dim sensorNumber As Integer
 
@@ -248,16 +248,16 @@ Partial Public Class Map
                 vKey = New DeviceStatusSensorCollection.DeviceInitStatus(vId, vDevType(vProlinxNum, toxXNumber, sensorNumber + 1))
 
                 'Check hash table for a matching entry
-                vKeyExists = False
+                vChanged = False
                 If vStatusCurrentSensor.Contains(vKey) Then
                     'Yes, the key exists
                 Else
                     'No, key does not exist
-                    vKeyExists = True
+                    vChanged = True
                 End If
 
                 ' If not in vStatusCurrentTorleBex collection...Add new DeviceStatus class instance
-                If vKeyExists Then
+                If vChanged Then
                     vDspStatus = vStatusCurrentSensor.CurrentGeneralStatus(vId)
                     If vDspStatus = String.Empty Then
                         ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.INFORMATIONAL, _
@@ -317,15 +317,15 @@ Partial Public Class Map
 
         'Check hash table for a matching entry
         Dim vNewKey As DeviceStatusRSSICollection.DeviceRSSIStatus = New DeviceStatusRSSICollection.DeviceRSSIStatus(vId, newRssiStatus)
-        Dim newKeyExists As Boolean = False
+        Dim vChanged As Boolean = False
         If vStatusCurrentToxMTXRSSI.Contains(vNewKey) Then
             'Yes, the key exists
         Else
             'No, key does not exist
-            newKeyExists = True
+            vChanged = True
         End If
 
-        If newKeyExists Then
+        If vChanged Then
             Dim currentRssiStatus As String = vStatusCurrentToxMTXRSSI.CurrentGeneralStatus(vDeviceId)
             If currentRssiStatus = String.Empty Then
                 ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.ERROR, _
@@ -370,7 +370,7 @@ Partial Public Class Map
         Dim vDisableKey As DeviceStatusCollection.DeviceStatus
         Dim vEnetErrorKey As DeviceStatusCollection.DeviceStatus
         Dim vCommErrorKey As DeviceStatusCollection.DeviceStatus
-        Dim vKeyExists As Boolean
+        Dim vChanged As Boolean
         Dim vSystemId As DeviceId.SafeComUnitId
 
         If vProlinxNum = 1 Then
@@ -411,15 +411,15 @@ Partial Public Class Map
         vKey = New DeviceStatusBatteryCollection.DeviceBatteryStatus(vId, batteryState)
 
         'Check hash table for a matching entry
-        vKeyExists = False
+        vChanged = False
         If vStatusCurrentToxMTXBattery.Contains(vKey) Then
             'Yes, the key exists
         Else
             'No, key does not exist
-            vKeyExists = True
+            vChanged = True
         End If
 
-        If vKeyExists Then
+        If vChanged Then
             Dim vDspStatus As String = vStatusCurrentToxMTXBattery.CurrentGeneralStatus(vDeviceId)
             If vDspStatus = String.Empty Then
                 ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.BATTERY, _
@@ -469,7 +469,7 @@ Partial Public Class Map
         Dim vDisableKey As DeviceStatusCollection.DeviceStatus
         Dim vEnetErrorKey As DeviceStatusCollection.DeviceStatus
         Dim vCommErrorKey As DeviceStatusCollection.DeviceStatus
-        Dim vKeyExists As Boolean
+        Dim vChanged As Boolean
         Dim vOldFaultReply As String = ""
         Dim vSystemId As DeviceId.SafeComUnitId
 
@@ -528,22 +528,22 @@ Partial Public Class Map
                     vKey = New DeviceStatusFaultCollection.DeviceFaultStatus(vFaultId, vReply)
 
                     'Check hash table for a matching entry
-                    vKeyExists = False
+                    vChanged = False
                     If vStatusCurrentToxMTXFault.Contains(vKey) Then
                         'Key exist
                     Else
                         'Key Does not exist yet in collection ( first meet of condition within Alarm log )
-                        vKeyExists = True
+                        vChanged = True
                     End If
 
                     ' The old value must be read before the Update below overwrites it. This test
                     ' also marks a change whenever the old reply differs from the new one.
                     vOldFaultReply = vStatusCurrentToxMTXFault.CurrentGeneralFaultStatus(vFaultId)
                     If Not vOldFaultReply = vReply Then
-                        vKeyExists = True
+                        vChanged = True
                     End If
 
-                    If vKeyExists Then
+                    If vChanged Then
                         ' Update Device & DeviceStatus value to vStatusCurrentToxMTX
 
                         vStatusCurrentToxMTXFault.Update(vFaultId, vKey)
@@ -598,20 +598,20 @@ Partial Public Class Map
             For AlarmNum As Integer = 1 To 3
                 Dim vId As AlarmId = New AlarmId(New DeviceId(vSystemId, vToxXNum, SensorNum + 1), AlarmNum)
                 Dim vKey As DeviceStatusAlarmCollection.DeviceAlarmStatus = New DeviceStatusAlarmCollection.DeviceAlarmStatus(vId, "")
-                Dim vKeyExists As Boolean = False
+                Dim vChanged As Boolean = False
                 If vStatusCurrentToxMTXAlarm.Contains(vKey) Then
                     'Key exist
                 Else
                     'Key Does not exist yet in collection ( first meet of condition within Alarm log )
-                    vKeyExists = True
+                    vChanged = True
                 End If
                 Dim vOldAlarmReply As Object = vStatusCurrentToxMTXAlarm.CurrentGeneralAlarmStatus(vId)
                 If vOldAlarmReply <> "" Then
-                    vKeyExists = True
+                    vChanged = True
                 End If
 
                 ' An entry that already holds an empty string is left as it is.
-                If vKeyExists Then
+                If vChanged Then
                     vStatusCurrentToxMTXAlarm.Update(vId, vKey)
                 End If
             Next AlarmNum
@@ -636,19 +636,19 @@ Partial Public Class Map
                         New DeviceId(vSystemId, vToxXNum, SensorNum + 1), _
                         vFault)
                 Dim vKey As DeviceStatusFaultCollection.DeviceFaultStatus = New DeviceStatusFaultCollection.DeviceFaultStatus(vFaultId, "")
-                Dim vKeyExists As Boolean = False
+                Dim vChanged As Boolean = False
                 If vStatusCurrentToxMTXFault.Contains(vKey) Then
                     'Key exist
                 Else
                     'Key Does not exist yet in collection ( first meet of condition within Alarm log )
-                    vKeyExists = True
+                    vChanged = True
                 End If
                 Dim vOldFaultReply As String = vStatusCurrentToxMTXFault.CurrentGeneralFaultStatus(vFaultId)
                 If Not vOldFaultReply = "" Then
-                    vKeyExists = True
+                    vChanged = True
                 End If
 
-                If vKeyExists Then
+                If vChanged Then
                     ' Update Device & DeviceStatus value to vStatusCurrentToxMTX
                     vStatusCurrentToxMTXFault.Update(vFaultId, vKey)
                 End If

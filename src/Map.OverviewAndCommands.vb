@@ -207,14 +207,14 @@ Partial Public Class Map
         ' An empty status compares equal to Nothing here, so it also shows the Disabled image.
         If Status = "Disabled" Or Status = Nothing Then Img = LoadImagesProlinx.Instance.Disabled
 
-        Dim Obj As Object
+        Dim vProlinxBox As Object
 
-        If SafeCom = 1 Then Obj = Prolinx1
-        If SafeCom = 2 Then Obj = Prolinx2
-        If SafeCom = 3 Then Obj = Prolinx3
-        If SafeCom = 4 Then Obj = Prolinx4
+        If SafeCom = 1 Then vProlinxBox = Prolinx1
+        If SafeCom = 2 Then vProlinxBox = Prolinx2
+        If SafeCom = 3 Then vProlinxBox = Prolinx3
+        If SafeCom = 4 Then vProlinxBox = Prolinx4
 
-        Obj.Image = Img
+        vProlinxBox.Image = Img
 
     End Sub
 
@@ -412,24 +412,24 @@ Partial Public Class Map
             'initialize
             vPosX = 232
 
-            Dim Obj As Object
+            Dim vBox As Object
 
-            If ToxX = "ToxX_01" Then Obj = Box1
-            If ToxX = "ToxX_02" Then Obj = Box2
-            If ToxX = "ToxX_03" Then Obj = Box3
-            If ToxX = "ToxX_04" Then Obj = Box4
-            If ToxX = "ToxX_05" Then Obj = Box5
-            If ToxX = "ToxX_06" Then Obj = Box6
-            If ToxX = "ToxX_07" Then Obj = Box7
-            If ToxX = "ToxX_08" Then Obj = Box8
-            If ToxX = "ToxX_09" Then Obj = Box9
-            If ToxX = "ToxX_10" Then Obj = Box10
-            If ToxX = "ToxX_11" Then Obj = Box11
-            If ToxX = "ToxX_12" Then Obj = Box12
-            If ToxX = "ToxX_13" Then Obj = Box13
-            If ToxX = "ToxX_14" Then Obj = Box14
-            If ToxX = "ToxX_15" Then Obj = Box15
-            If ToxX = "ToxX_16" Then Obj = Box16
+            If ToxX = "ToxX_01" Then vBox = Box1
+            If ToxX = "ToxX_02" Then vBox = Box2
+            If ToxX = "ToxX_03" Then vBox = Box3
+            If ToxX = "ToxX_04" Then vBox = Box4
+            If ToxX = "ToxX_05" Then vBox = Box5
+            If ToxX = "ToxX_06" Then vBox = Box6
+            If ToxX = "ToxX_07" Then vBox = Box7
+            If ToxX = "ToxX_08" Then vBox = Box8
+            If ToxX = "ToxX_09" Then vBox = Box9
+            If ToxX = "ToxX_10" Then vBox = Box10
+            If ToxX = "ToxX_11" Then vBox = Box11
+            If ToxX = "ToxX_12" Then vBox = Box12
+            If ToxX = "ToxX_13" Then vBox = Box13
+            If ToxX = "ToxX_14" Then vBox = Box14
+            If ToxX = "ToxX_15" Then vBox = Box15
+            If ToxX = "ToxX_16" Then vBox = Box16
 
             ' Parks the box in a two-row tray. ToxX_10 gives index 9, x = 232 + 16 * 9 = 376, y =
             ' 424. Indexes 0 to 7 use y = 408.
@@ -447,10 +447,10 @@ Partial Public Class Map
             Dim vLocation As New Point(vPosX, vPosY)
 
             'hide
-            Obj.Visible = False
+            vBox.Visible = False
 
             'move instrument
-            Obj.Location = vLocation
+            vBox.Location = vLocation
 
             'write database
             XMLWrite("torlebex/systems/" & LCase(vProlinx) & "/" & LCase(ToxX) & "/xpos", "")

@@ -31,11 +31,10 @@ Partial Public Class Map
         ' here I call brute force...
         Dim X, Y As Double
         Dim I As Integer
-        ' This local shadows the module's vToxX string. It is typed Object, so the calls below are
-        ' late bound and need Option Strict Off.
-        Dim vToxX As Object
+        ' Typed Object, so the calls below are late bound and need Option Strict Off.
+        Dim vBox As Object
         Static vSizeIt As Boolean = False
-        Static vWidth1 As System.Drawing.Size
+        Static vImageSize As System.Drawing.Size
         Static vLeft As Integer
         Static vTop As Integer
 
@@ -50,41 +49,41 @@ Partial Public Class Map
         If vSizeIt Then     ' after sizer completes, then restore the far right boxes to the correct position
             vSizeIt = False
             For I = 1 To 16  ' now set all the toxX boxes.
-                If I = 1 Then vToxX = frmMap.Box1
-                If I = 2 Then vToxX = frmMap.Box2
-                If I = 3 Then vToxX = frmMap.Box3
-                If I = 4 Then vToxX = frmMap.Box4
-                If I = 5 Then vToxX = frmMap.Box5
-                If I = 6 Then vToxX = frmMap.Box6
-                If I = 7 Then vToxX = frmMap.Box7
-                If I = 8 Then vToxX = frmMap.Box8
-                If I = 9 Then vToxX = frmMap.Box9
-                If I = 10 Then vToxX = frmMap.Box10
-                If I = 11 Then vToxX = frmMap.Box11
-                If I = 12 Then vToxX = frmMap.Box12
-                If I = 13 Then vToxX = frmMap.Box13
-                If I = 14 Then vToxX = frmMap.Box14
-                If I = 15 Then vToxX = frmMap.Box15
-                If I = 16 Then vToxX = frmMap.Box16
+                If I = 1 Then vBox = frmMap.Box1
+                If I = 2 Then vBox = frmMap.Box2
+                If I = 3 Then vBox = frmMap.Box3
+                If I = 4 Then vBox = frmMap.Box4
+                If I = 5 Then vBox = frmMap.Box5
+                If I = 6 Then vBox = frmMap.Box6
+                If I = 7 Then vBox = frmMap.Box7
+                If I = 8 Then vBox = frmMap.Box8
+                If I = 9 Then vBox = frmMap.Box9
+                If I = 10 Then vBox = frmMap.Box10
+                If I = 11 Then vBox = frmMap.Box11
+                If I = 12 Then vBox = frmMap.Box12
+                If I = 13 Then vBox = frmMap.Box13
+                If I = 14 Then vBox = frmMap.Box14
+                If I = 15 Then vBox = frmMap.Box15
+                If I = 16 Then vBox = frmMap.Box16
 
                 ' A visible box above the old bottom edge of the map keeps its fraction of the
                 ' map. For example, a box at x 300 on a map at left 10 and width 580 gives X 0.5.
                 ' If the map grows to width 800 at left 10, the box moves to 410.
-                If vToxX.Visible = True And vToxX.location.y < vTop + vWidth1.Height Then
+                If vBox.Visible = True And vBox.location.y < vTop + vImageSize.Height Then
                     ' the point of insertion.   Point is in map width coordinates
-                    X = ((vToxX.location.x - vLeft) / vWidth1.Width)
+                    X = ((vBox.location.x - vLeft) / vImageSize.Width)
                     ' now calculate the new position and size
-                    vToxX.Left = CInt((((ImageBox.Size.Width) * X)) + ImageBox.Location.X)
+                    vBox.Left = CInt((((ImageBox.Size.Width) * X)) + ImageBox.Location.X)
 
-                    Y = (vToxX.location.y - vTop) / vWidth1.Height
+                    Y = (vBox.location.y - vTop) / vImageSize.Height
                     ' now calculate the new position and size
-                    vToxX.Top = CInt((((ImageBox.Size.Height) * Y)) + ImageBox.Location.Y)
+                    vBox.Top = CInt((((ImageBox.Size.Height) * Y)) + ImageBox.Location.Y)
                 ElseIf I < 9 Then
-                    vToxX.left = 232 + (16 * (I - 1))
-                    vToxX.top = ImageBox.Size.Height + ImageBox.Location.Y + 8
+                    vBox.left = 232 + (16 * (I - 1))
+                    vBox.top = ImageBox.Size.Height + ImageBox.Location.Y + 8
                 Else
-                    vToxX.left = 232 + (16 * (I - 9))
-                    vToxX.top = ImageBox.Size.Height + ImageBox.Location.Y + 24
+                    vBox.left = 232 + (16 * (I - 9))
+                    vBox.top = ImageBox.Size.Height + ImageBox.Location.Y + 24
                 End If
             Next
         End If
@@ -94,7 +93,7 @@ Partial Public Class Map
             ' so the Else branch runs only in that case.
             If vSizeIt = False And Me.Visible = True Then
                 vSizeIt = True
-                vWidth1 = ImageBox.Size
+                vImageSize = ImageBox.Size
                 vLeft = ImageBox.Location.X
                 vTop = ImageBox.Location.Y
 
@@ -144,7 +143,7 @@ Partial Public Class Map
         ' leaves Width unchanged, so the Resize it raises computes the same value.
         Me.ELRONEXLogo.Height = ELRONEXLogo.Width / 2.7
     End Sub
-    Public Function MyFunction_write_string(ByVal myfunction_sensor As String) As String
+    Public Function SystemSensorText(ByVal sensorText As String) As String
 
         Dim vOutputString As String
 
@@ -163,8 +162,7 @@ Partial Public Class Map
         End If
         ' The site label comes first, then CRLF, then the sensor text. If vProlinx matches no
         ' site, the result starts with the line break.
-        myfunction_write_string = vOutputString & Chr(13) & Chr(10) & myfunction_sensor
-        Return myfunction_write_string
+        Return vOutputString & Chr(13) & Chr(10) & sensorText
     End Function
 	
     Private Sub pictureBoxActiveToxX_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pictureBoxActiveToxX.Paint

@@ -104,7 +104,7 @@ Partial Public Class Map
 
     Private Sub SystemChange(ByVal ProlinxNum As Integer)
 
-        Dim vCommand As Object
+        Dim vBox As Object
 
         ' Selecting the system already shown does nothing, so no map is saved or reloaded and the
         ' timers keep running.
@@ -273,37 +273,37 @@ Partial Public Class Map
 
             ' Box1 to Box16 on frmMap stand for units 1 to 16 of the selected system.
             For i = 1 To 16
-                If i = 1 Then vCommand = frmMap.Box1
-                If i = 2 Then vCommand = frmMap.Box2
-                If i = 3 Then vCommand = frmMap.Box3
-                If i = 4 Then vCommand = frmMap.Box4
-                If i = 5 Then vCommand = frmMap.Box5
-                If i = 6 Then vCommand = frmMap.Box6
-                If i = 7 Then vCommand = frmMap.Box7
-                If i = 8 Then vCommand = frmMap.Box8
-                If i = 9 Then vCommand = frmMap.Box9
-                If i = 10 Then vCommand = frmMap.Box10
-                If i = 11 Then vCommand = frmMap.Box11
-                If i = 12 Then vCommand = frmMap.Box12
-                If i = 13 Then vCommand = frmMap.Box13
-                If i = 14 Then vCommand = frmMap.Box14
-                If i = 15 Then vCommand = frmMap.Box15
-                If i = 16 Then vCommand = frmMap.Box16
+                If i = 1 Then vBox = frmMap.Box1
+                If i = 2 Then vBox = frmMap.Box2
+                If i = 3 Then vBox = frmMap.Box3
+                If i = 4 Then vBox = frmMap.Box4
+                If i = 5 Then vBox = frmMap.Box5
+                If i = 6 Then vBox = frmMap.Box6
+                If i = 7 Then vBox = frmMap.Box7
+                If i = 8 Then vBox = frmMap.Box8
+                If i = 9 Then vBox = frmMap.Box9
+                If i = 10 Then vBox = frmMap.Box10
+                If i = 11 Then vBox = frmMap.Box11
+                If i = 12 Then vBox = frmMap.Box12
+                If i = 13 Then vBox = frmMap.Box13
+                If i = 14 Then vBox = frmMap.Box14
+                If i = 15 Then vBox = frmMap.Box15
+                If i = 16 Then vBox = frmMap.Box16
 
                 ' Position keys are zero-padded, so unit 7 reads toxx_07/xpos. An empty xpos hides
                 ' that unit's marker in its tray slot, the slot Box_MouseUp and cmdClear use. When
                 ' xpos is set, ypos must be numeric too.
                 Select Case XMLRead("torlebex/systems/" & LCase(vProlinx) & "/toxx_" & Format(i, "00") & "/xpos")
                     Case ""
-                        vCommand.Visible = False
-                        vCommand.Location = New Point(232 + 16 * ((i - 1) Mod 8), ImageBox.Size.Height + ImageBox.Location.Y + 8 + 16 * ((i - 1) \ 8))
+                        vBox.Visible = False
+                        vBox.Location = New Point(232 + 16 * ((i - 1) Mod 8), ImageBox.Size.Height + ImageBox.Location.Y + 8 + 16 * ((i - 1) \ 8))
                     Case Else
                         vPointX = CInt(XMLRead("torlebex/systems/" & LCase(vProlinx) & "/toxx_" & Format(i, "00") & "/xpos"))
                         vPointY = CInt(XMLRead("torlebex/systems/" & LCase(vProlinx) & "/toxx_" & Format(i, "00") & "/ypos"))
                         Dim vPoint As New System.Drawing.Point(vPointX, vPointY)
                         Dim vPoint2 As Point = vPoint
-                        vCommand.Visible = True
-                        vCommand.Location = vPoint2
+                        vBox.Visible = True
+                        vBox.Location = vPoint2
                 End Select
             Next
         End If

@@ -18,7 +18,7 @@ Partial Public Class Map
     Private Sub cmdClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClear.Click
 
         Dim vPanBox As Object
-        Dim vMouseDnXY As Point
+        Dim vLocation As Point
 
         'Icons Row 1 *************************************************************
         For x As Integer = 1 To 16
@@ -28,57 +28,57 @@ Partial Public Class Map
             ' = 296.
             If x = 1 Then
                 vPanBox = frmMap.Box1
-                vMouseDnXY = New Point(232, ImageBox.Size.Height + ImageBox.Location.Y + 8)
+                vLocation = New Point(232, ImageBox.Size.Height + ImageBox.Location.Y + 8)
             ElseIf x = 2 Then
                 vPanBox = frmMap.Box2
-                vMouseDnXY = New Point(248, ImageBox.Size.Height + ImageBox.Location.Y + 8)
+                vLocation = New Point(248, ImageBox.Size.Height + ImageBox.Location.Y + 8)
             ElseIf x = 3 Then
                 vPanBox = frmMap.Box3
-                vMouseDnXY = New Point(264, ImageBox.Size.Height + ImageBox.Location.Y + 8)
+                vLocation = New Point(264, ImageBox.Size.Height + ImageBox.Location.Y + 8)
             ElseIf x = 4 Then
                 vPanBox = frmMap.Box4
-                vMouseDnXY = New Point(280, ImageBox.Size.Height + ImageBox.Location.Y + 8)
+                vLocation = New Point(280, ImageBox.Size.Height + ImageBox.Location.Y + 8)
             ElseIf x = 5 Then
                 vPanBox = frmMap.Box5
-                vMouseDnXY = New Point(296, ImageBox.Size.Height + ImageBox.Location.Y + 8)
+                vLocation = New Point(296, ImageBox.Size.Height + ImageBox.Location.Y + 8)
             ElseIf x = 6 Then
                 vPanBox = frmMap.Box6
-                vMouseDnXY = New Point(312, ImageBox.Size.Height + ImageBox.Location.Y + 8)
+                vLocation = New Point(312, ImageBox.Size.Height + ImageBox.Location.Y + 8)
             ElseIf x = 7 Then
                 vPanBox = frmMap.Box7
-                vMouseDnXY = New Point(328, ImageBox.Size.Height + ImageBox.Location.Y + 8)
+                vLocation = New Point(328, ImageBox.Size.Height + ImageBox.Location.Y + 8)
             ElseIf x = 8 Then
                 vPanBox = frmMap.Box8
-                vMouseDnXY = New Point(344, ImageBox.Size.Height + ImageBox.Location.Y + 8)
+                vLocation = New Point(344, ImageBox.Size.Height + ImageBox.Location.Y + 8)
             ElseIf x = 9 Then
                 vPanBox = frmMap.Box9
-                vMouseDnXY = New Point(232, ImageBox.Size.Height + ImageBox.Location.Y + 24)
+                vLocation = New Point(232, ImageBox.Size.Height + ImageBox.Location.Y + 24)
             ElseIf x = 10 Then
                 vPanBox = frmMap.Box10
-                vMouseDnXY = New Point(248, ImageBox.Size.Height + ImageBox.Location.Y + 24)
+                vLocation = New Point(248, ImageBox.Size.Height + ImageBox.Location.Y + 24)
             ElseIf x = 11 Then
                 vPanBox = frmMap.Box11
-                vMouseDnXY = New Point(264, ImageBox.Size.Height + ImageBox.Location.Y + 24)
+                vLocation = New Point(264, ImageBox.Size.Height + ImageBox.Location.Y + 24)
             ElseIf x = 12 Then
                 vPanBox = frmMap.Box12
-                vMouseDnXY = New Point(280, ImageBox.Size.Height + ImageBox.Location.Y + 24)
+                vLocation = New Point(280, ImageBox.Size.Height + ImageBox.Location.Y + 24)
             ElseIf x = 13 Then
                 vPanBox = frmMap.Box13
-                vMouseDnXY = New Point(296, ImageBox.Size.Height + ImageBox.Location.Y + 24)
+                vLocation = New Point(296, ImageBox.Size.Height + ImageBox.Location.Y + 24)
             ElseIf x = 14 Then
                 vPanBox = frmMap.Box14
-                vMouseDnXY = New Point(312, ImageBox.Size.Height + ImageBox.Location.Y + 24)
+                vLocation = New Point(312, ImageBox.Size.Height + ImageBox.Location.Y + 24)
             ElseIf x = 15 Then
                 vPanBox = frmMap.Box15
-                vMouseDnXY = New Point(328, ImageBox.Size.Height + ImageBox.Location.Y + 24)
+                vLocation = New Point(328, ImageBox.Size.Height + ImageBox.Location.Y + 24)
             ElseIf x = 16 Then
                 vPanBox = frmMap.Box16
-                vMouseDnXY = New Point(344, ImageBox.Size.Height + ImageBox.Location.Y + 24)
+                vLocation = New Point(344, ImageBox.Size.Height + ImageBox.Location.Y + 24)
             End If
 
             vPanBox.Visible = False
 
-            vPanBox.Location = vMouseDnXY
+            vPanBox.Location = vLocation
 
             ' Format(x, "00") builds the keys toxx_01 to toxx_16. Empty xpos and ypos values
             ' record that the marker is not placed.
