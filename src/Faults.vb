@@ -105,7 +105,6 @@ Public Class Faults
         tblFaultStyle.RowHeadersVisible = False
 
         cellStyleSen = New FormattableTextBoxColumn
-        cellStyleSen = New FormattableTextBoxColumn
         cellStyleSen.MappingName = "Sen"
         cellStyleSen.HeaderText = "Sen"
         cellStyleSen.Width = 60

@@ -8,11 +8,6 @@ Imports Torlebex.Configurations
 Partial Public Class Map
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-    Private d As Integer
-#End Region
-
 #Region " Event Handlers "
 
     Private Sub Prolinx2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Prolinx2.Click

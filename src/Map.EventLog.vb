@@ -140,7 +140,6 @@ Partial Public Class Map
 
         'DeviceId class instance for Log Event creation
         vId = New DeviceId(vSystemId, toxXNumber)
-        Dim vDeviceId As DeviceId = vId
         ' Create DeviceStatus class instance for device general status
         vKey = New DeviceStatusCollection.DeviceStatus(vId, vToxXStatus(vProlinxNum, toxXNumber))
 
@@ -159,7 +158,7 @@ Partial Public Class Map
         If vChanged Then
             ' The previous status must be read before the Update below replaces it. An empty
             ' string marks the first status seen for this instrument.
-            vDspStatus = vStatusCurrentSafeCom.CurrentGeneralStatus(vDeviceId)
+            vDspStatus = vStatusCurrentSafeCom.CurrentGeneralStatus(vId)
             If vDspStatus = String.Empty Then
                 ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.INFORMATIONAL, _
                                          String.Format("SAFECOM: {0} Instrument: {1} - {2} to {3}", _
@@ -178,7 +177,7 @@ Partial Public Class Map
             End If
 
             ' Update Device & DeviceStatus value to vStatusCurrentSafeCom
-            vStatusCurrentSafeCom.Update(vDeviceId, vKey)
+            vStatusCurrentSafeCom.Update(vId, vKey)
 
         End If
 
@@ -199,7 +198,6 @@ Partial Public Class Map
         If vStartup = False Then Exit Sub
 
         Dim vDspStatus As String = ""
-        Dim vDeviceId As DeviceId
         Dim vId As DeviceId
         Dim vKey As DeviceStatusSensorCollection.DeviceInitStatus
         Dim vDisableKey As DeviceStatusCollection.DeviceStatus
@@ -223,7 +221,6 @@ Partial Public Class Map
 
         ' Ignore if TOXX is disabled
         vId = New DeviceId(vSystemId, toxXNumber)
-        vDeviceId = vId
         vDisableKey = New DeviceStatusCollection.DeviceStatus(vId, "Disabled")
         ' The status text must match what UpdateStatusEventLog stored exactly, since the lookup is
         ' for this device with this exact status.
@@ -301,13 +298,11 @@ Partial Public Class Map
         ' example, 79.9 gives LOW and 80 gives GOOD.
         If CDbl(vDevSignal(Prolinx, ToxX)) < 80 Then newRssiStatus = DeviceStatusRSSICollection.DeviceRSSIStatus.RSSIStatusId.LOW
 
-        Dim vDeviceId As DeviceId
         ' The system of the gateway given, as the other event log routines work it out: 1 is ALPHA
         ' to 4 DELTA.
         Dim vSystemId As DeviceId.SafeComUnitId = CType(Prolinx, DeviceId.SafeComUnitId)
         'DeviceId class instance for Log Event creation
         Dim vId As DeviceId = New DeviceId(vSystemId, ToxX)
-        vDeviceId = vId
 
         ' Only log instruments that are enabled
         Dim vKey As DeviceStatusCollection.DeviceStatus = New DeviceStatusCollection.DeviceStatus(vId, "Enabled")
@@ -326,26 +321,26 @@ Partial Public Class Map
         End If
 
         If vChanged Then
-            Dim currentRssiStatus As String = vStatusCurrentToxMTXRSSI.CurrentGeneralStatus(vDeviceId)
+            Dim currentRssiStatus As String = vStatusCurrentToxMTXRSSI.CurrentGeneralStatus(vId)
             If currentRssiStatus = String.Empty Then
                 ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.ERROR, _
                                            String.Format("SAFECOM: {0} Instrument: {1} - {2} at {3} signal strength", _
                                                          FormatSafeComName(vSystemId), _
                                                          ToxX.ToString.PadLeft(2), _
                                                          InstrumentTypeDescription(vInstrumentType(Prolinx, ToxX)), _
-                                                         ToTitleCase(CType(newRssiStatus, [Enum]).ToString)))
+                                                         ToTitleCase(newRssiStatus.ToString)))
             Else
                 ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.SIGNAL_CHANGE, _
                                            String.Format("SAFECOM: {0} Instrument: {1} - {2} at {3} signal strength from {4} signal strength", _
                                                          FormatSafeComName(vSystemId), _
                                                          ToxX.ToString.PadLeft(2), _
                                                          InstrumentTypeDescription(vInstrumentType(Prolinx, ToxX)), _
-                                                         ToTitleCase(CType(newRssiStatus, [Enum]).ToString), _
+                                                         ToTitleCase(newRssiStatus.ToString), _
                                                          ToTitleCase(currentRssiStatus)))
             End If
 
             ' Update Device & DeviceStatus value to vStatusCurrentToxMTX
-            vStatusCurrentToxMTXRSSI.Update(vDeviceId, vNewKey)
+            vStatusCurrentToxMTXRSSI.Update(vId, vNewKey)
         End If
 
 
@@ -364,7 +359,6 @@ Partial Public Class Map
 
         If vStartup = False Then Exit Sub
 
-        Dim vDeviceId As DeviceId
         Dim vId As DeviceId
         Dim vKey As DeviceStatusBatteryCollection.DeviceBatteryStatus
         Dim vDisableKey As DeviceStatusCollection.DeviceStatus
@@ -387,7 +381,6 @@ Partial Public Class Map
 
         ' Ignore if TOXX is disabled
         vId = New DeviceId(vSystemId, vToxXNum)
-        vDeviceId = vId
         vDisableKey = New DeviceStatusCollection.DeviceStatus(vId, "Disabled")
         If vStatusCurrentSafeCom.Contains(vDisableKey) Then Exit Sub
         ' Ignore if TOXX is faulted
@@ -420,21 +413,21 @@ Partial Public Class Map
         End If
 
         If vChanged Then
-            Dim vDspStatus As String = vStatusCurrentToxMTXBattery.CurrentGeneralStatus(vDeviceId)
+            Dim vDspStatus As String = vStatusCurrentToxMTXBattery.CurrentGeneralStatus(vId)
             If vDspStatus = String.Empty Then
                 ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.BATTERY, _
                                          String.Format("SAFECOM: {0} Instrument: {1} - {2} at {3} power", _
                                          FormatSafeComName(vSystemId), _
                                          vToxXNum.ToString.PadLeft(2), _
                                          InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum)), _
-                                         ToTitleCase(CType(batteryState, [Enum]).ToString)))
+                                         ToTitleCase(batteryState.ToString)))
             Else
                 ActionEvent.Instance.Log(Torlebex.Action.TypeEnum.BATTERY_CHANGE, _
                                          String.Format("SAFECOM: {0} Instrument: {1} - {2} at {3} power from {4} power", _
                                          FormatSafeComName(vSystemId), _
                                          vToxXNum.ToString.PadLeft(2), _
                                          InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum)), _
-                                         ToTitleCase(CType(batteryState, [Enum]).ToString), _
+                                         ToTitleCase(batteryState.ToString), _
                                          ToTitleCase(vDspStatus)))
             End If
 
@@ -462,7 +455,6 @@ Partial Public Class Map
 
         If vStartup = False Then Exit Sub
 
-        Dim vDeviceId As DeviceId
         Dim vId As DeviceId
         Dim vFaultId As DeviceFaultId
         Dim vKey As DeviceStatusFaultCollection.DeviceFaultStatus
@@ -487,7 +479,6 @@ Partial Public Class Map
 
         ' Ignore if TOXX is disabled
         vId = New DeviceId(vSystemId, vToxXNum)
-        vDeviceId = vId
         vDisableKey = New DeviceStatusCollection.DeviceStatus(vId, "Disabled")
         If vStatusCurrentSafeCom.Contains(vDisableKey) Then Exit Sub
         ' Ignore if TOXX is faulted
@@ -521,7 +512,6 @@ Partial Public Class Map
                     vId = New DeviceId(vSystemId, vToxXNum, SensorNum + 1)
                     ' This block runs only for sensors whose status slot 0 is not Disable. For a
                     ' disabled sensor the stored fault state is left as it was.
-                    vDeviceId = vId
 
                     ' If not in vStatusCurrentTorleBex collection...Add new DeviceStatus class instance
                     vFaultId = New DeviceFaultId(vId, vFault)

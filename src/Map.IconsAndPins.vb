@@ -12,7 +12,6 @@ Partial Public Class Map
         Dim newLocation As MapPoint.Location
         Dim pushpin As MapPoint.Pushpin
         Dim pushpinExists As Boolean
-        Dim ErrMsg As String
         Dim sLongitude As String = 0
         Dim sLatitude As String = 0
 
@@ -264,9 +263,6 @@ Errorhandler:
     '  This stops the Pin from bouncing back to 0.0.0.0 coordinates
     '---------------------------------------------------------------------------
     Private Sub LocatePin(ByVal ToxX As String)
-        Dim ToxXNumber As Integer = 0
-        Dim poll As Integer = 1
-
         ' UpdateGPS is called only when the reported position differs from the stored one. An
         ' unchanged unit keeps its pin and is not redrawn on every poll.
         If vLongitude(Strings.Right(vProlinx, 1), Strings.Right(ToxX, 2)) <> vLong2(Strings.Right(vProlinx, 1), Strings.Right(ToxX, 2)) _
@@ -279,19 +275,9 @@ Errorhandler:
         End If
     End Sub
     Private Sub UpdateStatus(ByVal ToxX As String)
-        Dim FMaster, FInstr, FAlarm, FAlarmAck, Flashing_Fast, Flashing_Slow, NoComm As Boolean
         Dim ToxXNumber As Integer
-        Dim im As Drawing.Image
 
         If vStartup = False Then Exit Sub
-
-        FMaster = False
-        FInstr = False
-
-        FAlarm = False
-        FAlarmAck = False
-        Flashing_Fast = False
-        Flashing_Slow = False
 
         ' Assigning the two-digit suffix to an Integer converts it, so "07" becomes 7.
         ToxXNumber = Strings.Right(ToxX, 2)

@@ -41,8 +41,6 @@ Partial Public Class Map
             Dim vPollError As Boolean = False
             Dim vRestore As Boolean = False
 
-            Dim ToxXStrt As Integer
-
             vPollError = False
 
             ' A disabled unit keeps its status and loses its error count, but its image is still
@@ -52,13 +50,6 @@ Partial Public Class Map
                 vSafeComCommCounter(i) = 0
 
             Else
-
-                ' Each unit owns a quarter of the OPC tags. With 64 tags the units start at 1, 17,
-                ' 33 and 49.
-                If i = 1 Then ToxXStrt = 1
-                If i = 2 Then ToxXStrt = (vOPCTagCount / 4) + 1
-                If i = 3 Then ToxXStrt = (vOPCTagCount / 2) + 1
-                If i = 4 Then ToxXStrt = ((vOPCTagCount / 4) * 3) + 1
 
                 'loop for all ToxX
                 For j = 1 To 16
@@ -265,8 +256,6 @@ Partial Public Class Map
         cs.MappingName = "ToxX"
         cs.RowHeadersVisible = False
 
-        'set default
-        col = New FormattableTextBoxColumn
         'set columns
         col = New FormattableTextBoxColumn
         col.MappingName = "Sen"

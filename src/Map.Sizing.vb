@@ -9,10 +9,6 @@ Partial Public Class Map
     Inherits System.Windows.Forms.Form
 
 	Private Sub Map_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
-        Dim n As Integer
-
-        n = 100
-
         ' Keeps the form at least 1024 by 724 by forcing both dimensions back when either one is
         ' smaller.
         If Name = "Map" And (Me.Width < 1024 Or Me.Height < 724) Then

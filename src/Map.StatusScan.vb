@@ -76,11 +76,11 @@ Partial Public Class Map
 
                     ElseIf newalarm = True And alarmlevel = "True" And vToxXStatus(vProlinxNum, vToxXNum) <> "Sleep Mode" Then
 
-                        ActionEvent.Instance.Log(Action.TypeEnum.ALARM, String.Format("SAFECOM: {0} Instrument: {1} - {2} Sensor: {3} Type: {4} Value: {5} Alm1: {6} Alm2: {7} Alm3: {8} Units: {9} Action: Level {10} {11}", FormatSafeComName(vSafeComUnitId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum)), vSensorNum, vDevType, vDevValue, vDevAlm1, vDevAlm2, vDevAlm3, vDevUnits, CStr(vDevAlmNum), FormatMessage("Alarm")))
+                        ActionEvent.Instance.Log(Action.TypeEnum.ALARM, String.Format("SAFECOM: {0} Instrument: {1} - {2} Sensor: {3} Type: {4} Value: {5} Alm1: {6} Alm2: {7} Alm3: {8} Units: {9} Action: Level {10} {11}", FormatSafeComName(vSafeComUnitId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum)), vSensorNum, vDevType, vDevValue, vDevAlm1, vDevAlm2, vDevAlm3, vDevUnits, vDevAlmNum, FormatMessage("Alarm")))
                         vStatusCurrentToxMTXAlarm.Update(DeviceAlmId, DeviceAlmStat)
                         PlayAudioError()
                     ElseIf newalarm = True And alarmlevel = "False" Then
-                        ActionEvent.Instance.Log(Action.TypeEnum.ALARM, String.Format("SAFECOM: {0} Instrument: {1} - {2} Sensor: {3} Type: {4} Value: {5} Alm1: {6} Alm2: {7} Alm3: {8} Units: {9} Action: Level {10} {11}", FormatSafeComName(vSafeComUnitId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum)), vSensorNum, vDevType, vDevValue, vDevAlm1, vDevAlm2, vDevAlm3, vDevUnits, CStr(vDevAlmNum), FormatMessage("Normal")))
+                        ActionEvent.Instance.Log(Action.TypeEnum.ALARM, String.Format("SAFECOM: {0} Instrument: {1} - {2} Sensor: {3} Type: {4} Value: {5} Alm1: {6} Alm2: {7} Alm3: {8} Units: {9} Action: Level {10} {11}", FormatSafeComName(vSafeComUnitId), vToxXNum.ToString.PadLeft(2), Utils.InstrumentTypeDescription(vInstrumentType(vProlinxNum, vToxXNum)), vSensorNum, vDevType, vDevValue, vDevAlm1, vDevAlm2, vDevAlm3, vDevUnits, vDevAlmNum, FormatMessage("Normal")))
                         vStatusCurrentToxMTXAlarm.Update(DeviceAlmId, DeviceAlmStat)
                     End If
                 End If
@@ -199,7 +199,6 @@ Partial Public Class Map
     End Sub
 
     Private Sub PlayAudioError()
-        Dim retstatus As Integer = 0
         Try
             ' SND_ASYNC returns at once so the scan is not held up. SND_NOSTOP leaves a sound that
             ' is already playing alone. SND_NODEFAULT keeps it silent if Alert.wav is missing.
@@ -212,20 +211,8 @@ Partial Public Class Map
         Dim vSensorNum As Integer
         Dim vProlinxNum As Integer
         Dim vToxXNum As Integer
-        Dim vMsgText As Object = False
-        Dim vMsg As String
-        Dim vMsgTitle As String
-        Dim vValue As Integer
-        Dim vToxXGenStat(4, 16) As Boolean
-        Dim vToxXAlmStat(4, 16) As Boolean
-        Dim vToxXFaultStat(4, 16) As Boolean
-        Dim vToxXEnetErrorStat(4, 16) As Boolean
-        Dim vToxXSleepStat(4, 16) As Boolean
-        Dim vScanTime As Date
-        Dim vTagRead As String
 
         If vStartup = False Then Exit Sub
-        vScanTime = Now
         vProlinxNum = vProlinxScanned
         ' A disabled unit keeps its communication counter at zero.
         If vSafeComStatus(vProlinxNum) = "Disabled" Then vSafeComCommCounter(vProlinxNum) = 0
@@ -235,11 +222,6 @@ Partial Public Class Map
             ' scan.
             UpdateToxXStatus(vProlinxNum, vToxXNum)
         Next
-        Array.Clear(vToxXGenStat, 0, 64)
-        Array.Clear(vToxXAlmStat, 0, 64)
-        Array.Clear(vToxXSleepStat, 0, 64)
-        Array.Clear(vToxXFaultStat, 0, 64)
-        Array.Clear(vToxXEnetErrorStat, 0, 64)
         For vToxXNum = 1 To 16
             For vSensorNum = 1 To 6
                 'Change alarm on to alarm
@@ -287,18 +269,12 @@ Partial Public Class Map
         If vProlinxScanned > 4 Then vProlinxScanned = 1
     End Sub
     Private Sub UpdateToxXStatus(ByVal vProlinxPointer As Integer, ByVal vToxXPointer As Integer)
-        Dim vProlinxString As String
-        Dim vToxXString As String
-        Dim vTagRead As String
         Dim Alarm As Boolean = False
         Dim Fault As Boolean = False
         Dim Ack As Boolean = False
         Dim Sleep As Boolean = False
         Dim ToxXComm As Boolean = False
         Dim ToxXDisable As Boolean = False
-
-        vProlinxString = String.Concat("Prolinx", Format(vProlinxPointer, "0"))
-        vToxXString = String.Concat("ToxX_", Format(vToxXPointer, "00"))
 
         If vStartup = False Then Exit Sub
         'Check to see if the ENet module is in Error

@@ -301,9 +301,8 @@ Partial Public Class Map
                         vPointX = CInt(XMLRead("torlebex/systems/" & LCase(vProlinx) & "/toxx_" & Format(i, "00") & "/xpos"))
                         vPointY = CInt(XMLRead("torlebex/systems/" & LCase(vProlinx) & "/toxx_" & Format(i, "00") & "/ypos"))
                         Dim vPoint As New System.Drawing.Point(vPointX, vPointY)
-                        Dim vPoint2 As Point = vPoint
                         vBox.Visible = True
-                        vBox.Location = vPoint2
+                        vBox.Location = vPoint
                 End Select
             Next
         End If

@@ -18,13 +18,9 @@ Partial Public Class Map
     Private Sub UpdateDetails()
         Dim k As Integer
         Dim vIndex As Integer
-        Dim vBlankIndex As Object
-        Dim vNtwkStr As String
         Dim vToxXStatus As String
         Dim vGasFault As Boolean
-        Dim vShutdownTime As Date
 
-        vShutdownTime = Now
         ' The unit number is the last two characters of the tag name, so "ToxX_07" gives 7. This
         ' must agree with the vIndex mapping below.
         vToxXStatus = Main.vToxXStatus(vProlinxNum, CInt(Microsoft.VisualBasic.Right(vToxXFrozen, 2)))
@@ -87,8 +83,6 @@ Partial Public Class Map
             Case "ToxX_16"
                 vIndex = 16
         End Select
-
-        vNtwkStr = vProlinx & ".Tags." & vToxXFrozen & "_"
 
         Select Case vInstrumentType(vProlinxNum, vIndex)
 
@@ -400,10 +394,6 @@ Partial Public Class Map
             dataGridSensorData.Visible = False
         Else
             dataGridSensorData.Visible = True
-        End If
-
-        If vGridType(0) = "" Or vGridType(1) = "" Or vGridType(2) = "" Or vGridType(3) = "" Then
-            vBlankIndex = 100
         End If
 
         ' This must be called last, because it displays the grid buffers filled above.

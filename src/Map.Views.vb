@@ -254,8 +254,7 @@ Partial Public Class Map
 
         ' Markers move only while vDrag is set. A plain mouse-over does nothing.
         If vDrag Then
-            Dim vTargetPos As New Point
-            vTargetPos = Me.PointToClient(MousePosition)
+            Dim vTargetPos As Point = Me.PointToClient(MousePosition)
             ' Marker Location is relative to its parent. Subtracting grpLocations' position turns
             ' the form client point into grpLocations' coordinates.
             vTargetPos.Offset(vMouseX - grpLocations.Location.X, vMouseY - grpLocations.Location.Y)

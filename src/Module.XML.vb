@@ -62,12 +62,8 @@ XMLFailure:
 
 
     Function GetColor(ByVal Param As String) As System.Drawing.Color
-        Dim c As New System.Drawing.Color
-
         ' Param "Back" reads torlebex/options/back, parsed as an HTML colour such as "#FF0000".
-        c = ColorTranslator.FromHtml(XMLRead("torlebex/options/" & LCase(Param)))
-
-        GetColor = c
+        GetColor = ColorTranslator.FromHtml(XMLRead("torlebex/options/" & LCase(Param)))
     End Function
 
 End Module
