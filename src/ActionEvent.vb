@@ -36,13 +36,13 @@ Public Class ActionEvent
 
         ' Open the FileInfo object and then create the file
         '
-        Dim backup As New FileInfo(torlebexLogFullPath)
+        Dim logFile As New FileInfo(torlebexLogFullPath)
         ' Opened before the read-only flag is set. The flag only affects later opens, so this
         ' stream can still write.
-        writer = backup.CreateText()
+        writer = logFile.CreateText()
 
         ' Make the file read-only so nobody messes with it
-        backup.Attributes = FileAttributes.ReadOnly
+        logFile.Attributes = FileAttributes.ReadOnly
 
         m_logEntries = New StringBuilder
     End Sub

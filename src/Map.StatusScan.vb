@@ -359,7 +359,7 @@ Partial Public Class Map
         Call UpdateStatusEventLog(vProlinxPointer, vToxXPointer)
 
     End Sub
-    Private Sub ClearDevArray(ByVal vProlinx As Integer)
+    Private Sub ClearDevArray(ByVal vProlinxNum As Integer)
         Dim vSensorIndex As Integer
         Dim vDevStatIndex As Integer
         Dim vDevFaultIndex As Integer
@@ -368,23 +368,23 @@ Partial Public Class Map
         ' Index 0 is cleared as well as 1 to 16 and 1 to 6, so no slot keeps data from before.
         For vToxXIndex = 0 To 16
             For vSensorIndex = 0 To 6
-                vDevType(vProlinx, vToxXIndex, vSensorIndex) = vbNullString
-                vDevUnits(vProlinx, vToxXIndex, vSensorIndex) = vbNullString
-                vDevMin(vProlinx, vToxXIndex, vSensorIndex) = vbNullString
-                vDevMax(vProlinx, vToxXIndex, vSensorIndex) = vbNullString
-                vDevAvg(vProlinx, vToxXIndex, vSensorIndex) = vbNullString
-                vDevAlm1(vProlinx, vToxXIndex, vSensorIndex) = vbNullString
-                vDevAlm2(vProlinx, vToxXIndex, vSensorIndex) = vbNullString
-                vDevAlm3(vProlinx, vToxXIndex, vSensorIndex) = vbNullString
+                vDevType(vProlinxNum, vToxXIndex, vSensorIndex) = vbNullString
+                vDevUnits(vProlinxNum, vToxXIndex, vSensorIndex) = vbNullString
+                vDevMin(vProlinxNum, vToxXIndex, vSensorIndex) = vbNullString
+                vDevMax(vProlinxNum, vToxXIndex, vSensorIndex) = vbNullString
+                vDevAvg(vProlinxNum, vToxXIndex, vSensorIndex) = vbNullString
+                vDevAlm1(vProlinxNum, vToxXIndex, vSensorIndex) = vbNullString
+                vDevAlm2(vProlinxNum, vToxXIndex, vSensorIndex) = vbNullString
+                vDevAlm3(vProlinxNum, vToxXIndex, vSensorIndex) = vbNullString
                 For vDevStatIndex = 0 To 3
-                    vDevStatus(vProlinx, vToxXIndex, vSensorIndex, vDevStatIndex) = vbNullString
+                    vDevStatus(vProlinxNum, vToxXIndex, vSensorIndex, vDevStatIndex) = vbNullString
                 Next
                 For vDevFaultIndex = 0 To 5
-                    vDevFaultType(vProlinx, vToxXIndex, vSensorIndex, vDevFaultIndex) = vbNullString
+                    vDevFaultType(vProlinxNum, vToxXIndex, vSensorIndex, vDevFaultIndex) = vbNullString
                 Next
             Next
-            vDevBattery(vProlinx, vToxXIndex) = vbNullString
-            vDevSignal(vProlinx, vToxXIndex) = vbNullString
+            vDevBattery(vProlinxNum, vToxXIndex) = vbNullString
+            vDevSignal(vProlinxNum, vToxXIndex) = vbNullString
         Next
 
     End Sub

@@ -29,12 +29,12 @@ Public Class TransmitForm
     End Sub
 
     Private Sub TransmitForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim tx As Integer
+        Dim vIndex As Integer
         ' The last two characters give the index, so a value ending "07" gives 7.
-        tx = CType(Microsoft.VisualBasic.Right(vToxXFrozen, 2), Integer)
+        vIndex = CType(Microsoft.VisualBasic.Right(vToxXFrozen, 2), Integer)
 
         RadioButton4.Enabled = False
-        If vToxXStatus(vProlinxNum, tx) = "Sleep Mode" Then
+        If vToxXStatus(vProlinxNum, vIndex) = "Sleep Mode" Then
             RadioButton4.Enabled = True
         Else
             RadioButton4.Enabled = False
