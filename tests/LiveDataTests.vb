@@ -1,4 +1,4 @@
-''' <summary>Jobs of the live data path, each run from the program's start through its Simulation menu.</summary>
+''' <summary>The live data path, each part run from the program's start through its Simulation menu.</summary>
 Public Class LiveDataTests
 
     <Fact>

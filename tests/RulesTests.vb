@@ -1,4 +1,4 @@
-''' <summary>The rules the live data jobs rest on, run on the started program's own routines.</summary>
+''' <summary>The rules the live data path rests on, run on the started program's own routines.</summary>
 Public Class RulesTests
 
     ''' <summary>Delta detector 16 is idle in the shipped settings, so the rules run there.</summary>
