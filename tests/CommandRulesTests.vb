@@ -1,5 +1,6 @@
 ''' <summary>The rules under the detector commands: when writes are dropped, and what the dialogs hand on.</summary>
 Public Class CommandRulesTests
+    Inherits RunningProgram
 
     <Fact>
     Public Sub WritesSkipAGatewayInErrorOrDisabledAndUnknownTagsAreLogged()

@@ -1,5 +1,6 @@
 ''' <summary>Commands on a selected detector and the program's dialogs, from its start, against the OPC stand-in.</summary>
 Public Class CommandTests
+    Inherits RunningProgram
 
     <Fact>
     Public Sub SelectingEnablingAndDisablingADetectorAndSwitchingSystem()
@@ -55,6 +56,8 @@ Public Class CommandTests
             Answer(Dialog("Transmit Command"), "Cancel")
             Assert.Equal("0", OpcValue("Prolinx1.Tags.ToxX_02_Write_Trigger"))
 
+            ' The button is enabled again only once the first dialog's ShowDialog has returned.
+            WaitFor(Function() OnUi(Function() Form.cmdAck.Enabled))
             Dim from As Integer = LogCount()
             Begin(Sub() Form.cmdAck.PerformClick())
             Dim transmit As TransmitForm = CType(Dialog("Transmit Command"), TransmitForm)

@@ -1,5 +1,6 @@
 ''' <summary>The live data path, each part run from the program's start through its Simulation menu.</summary>
 Public Class LiveDataTests
+    Inherits RunningProgram
 
     <Fact>
     Public Sub ScanningShowsIconsGatewaysAndTheCycledSensorGrid()

@@ -29,10 +29,22 @@ Public Module Program
         For Each ptm As String In Directory.GetFiles(AppDir, "*.ptm")
             File.Delete(ptm)
         Next
-        Dim ui As New Thread(AddressOf Main.Main)
+        ' The form is built on the thread that runs it, as the program's own start does: a test
+        ' thread that built it would be left holding the form's synchronization context. Where the
+        ' form cannot be built, the tests meet the same exception when they reach it.
+        Dim built As New ManualResetEvent(False)
+        Dim ui As New Thread(Sub()
+                                 Try
+                                     Dim map As Map = Main.frmMap
+                                 Finally
+                                     built.Set()
+                                 End Try
+                                 Main.Main()
+                             End Sub)
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
+        built.WaitOne(60000)
         WaitFor(Function() Form.IsHandleCreated AndAlso Form.Visible, 60)
     End Sub
 
@@ -197,3 +209,14 @@ Public Module Program
         Return Array.IndexOf(Kepware.vOPCItemID, itemID)
     End Function
 End Module
+
+''' <summary>
+''' The test classes start the program as they are made. Mono runs Main's initializer, which builds
+''' the form, before a test method that names Main begins, so starting here keeps the form on the
+''' program's own thread.
+''' </summary>
+Public MustInherit Class RunningProgram
+    Protected Sub New()
+        Program.Start()
+    End Sub
+End Class

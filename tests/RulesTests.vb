@@ -1,5 +1,6 @@
 ''' <summary>The rules the live data path rests on, run on the started program's own routines.</summary>
 Public Class RulesTests
+    Inherits RunningProgram
 
     ''' <summary>Delta detector 16 is idle in the shipped settings, so the rules run there.</summary>
     Private Shared Sub Reset()

@@ -1,4 +1,5 @@
 Public Class StartTests
+    Inherits RunningProgram
 
     <Fact>
     Public Sub MainWindowLoadsSettingsConnectsAndLogsTheSession()

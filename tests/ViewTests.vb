@@ -1,5 +1,6 @@
 ''' <summary>The map, graphical layout and event log views and the window sizing, from the program's start.</summary>
 Public Class ViewTests
+    Inherits RunningProgram
 
     Private Shared Function Pin(ByVal name As String) As MapPoint.Pushpin
         Return OnUi(Function() Form.AxMap.ActiveMap.FindPushpin(name))
