@@ -50,7 +50,6 @@ Public Module Program
 
     ''' <summary>Started, past the ten dwell ticks of startup.</summary>
     Public Sub Started()
-        Start()
         WaitFor(Function() Main.vStartup, 60)
         ' A dialog left open by a failed test would keep the main window disabled.
         OnUi(Sub()

@@ -3,7 +3,6 @@ Public Class StartTests
 
     <Fact>
     Public Sub MainWindowLoadsSettingsConnectsAndLogsTheSession()
-        Program.Start()
         WaitFor(Function() EventLogLines().Any(Function(l) l.Contains("SAFECOM: Alpha Active")))
 
         Assert.True(Main.vKepwareOk)
